@@ -1,0 +1,438 @@
+Imports System.IO
+Imports System.Net
+Imports CrystalDecisions.Shared
+Imports CrystalDecisions.CrystalReports.Engine
+Imports dso = DSOFile
+Imports cr = CRAXDDRT
+
+Partial Public Class FrmCrAnalyzer
+    Inherits System.Windows.Forms.Form
+
+    'Global Variable definition
+
+    ''' <summary>
+    ''' Sorting always runs ascending. Rows are rebuilt in key order and then renumbered.
+    ''' </summary>
+    Private Sub Grd_ColumnClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles Grd.ColumnClick
+        ' While events are disabled, clicks do nothing, so rows keep the positions that row
+        ' indexes point to.
+        If Not Me.m_blnEventEnabled Then Return
+
+        Cursor.Current = Cursors.WaitCursor
+        Dim sl As New SortedList(Of String, ListViewItem)
+        Dim strCopy As String
+        For Ii As Integer = 0 To Me.Grd.Items.Count - 1
+            ' Text columns sort by their raw text. Every other column is treated as a number.
+            Select Case CType(e.Column, m_ColIdx)
+                Case m_ColIdx.Nm, m_ColIdx.Ppi, m_ColIdx.St, m_ColIdx.Ed, m_ColIdx.Sts, m_ColIdx.Cmt
+                    strCopy = Me.Grd.Items(Ii).SubItems(e.Column).Text
+                Case Else
+                    ' Zero counts are left blank, so a blank sorts as ten spaces, ahead of any
+                    ' padded number.
+                    If Me.Grd.Items(Ii).SubItems(e.Column).Text.Trim = String.Empty Then
+                        strCopy = Space(10)
+                    Else
+                        ' Right-padding to width 10 makes string order match numeric order:
+                        ' "1,234" becomes "      1234", which sorts after "        99".
+                        strCopy = CDec(Me.Grd.Items(Ii).SubItems(e.Column).Text).ToString.PadLeft(10)
+                    End If
+            End Select
+            ' The tab and the file path are appended because SortedList rejects duplicate keys;
+            ' equal values then order by path.
+            strCopy &= vbTab & Grd.Items(Ii).SubItems(1).Text
+            sl.Add(strCopy, Me.Grd.Items(Ii))
+        Next
+        With Me.Grd
+            .BeginUpdate()
+            .Items.Clear()
+            For Ii As Integer = 0 To sl.Count - 1
+                .Items.Add(sl.Values(Ii))
+            Next
+            ' Renumbering starts at row 0 because every row has moved.
+            Call GrdRenumber(0)
+            .EndUpdate()
+        End With
+        sl.Clear()
+        sl = Nothing
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub Grd_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Grd.KeyDown
+        'copy to clipboard while keydown or selected KeyEvent in contextmenu
+        If Not Me.m_blnEventEnabled Then Return
+
+        Dim intMode As Integer = 0
+        ' Ctrl+Alt+C must be tested before Ctrl+C, because it also satisfies the Ctrl+C test. The
+        ' context menu items pass themselves as sender.
+        If sender Is Me.tsmCopyAll OrElse (e.KeyCode = Keys.C AndAlso e.Control AndAlso e.Alt) Then
+            intMode = 1
+        ElseIf sender Is Me.tsmCopySelection OrElse (e.KeyCode = Keys.C AndAlso e.Control) Then
+            intMode = 2
+        End If
+        If intMode = 0 Then Return
+
+        ' The header row is always written, even when no row is selected.
+        Dim strWk As String = String.Empty
+        For Ii As Integer = 0 To Me.Grd.Columns.Count - 1
+            If Ii > 0 Then strWk &= vbTab
+            strWk &= Me.Grd.Columns(Ii).Text
+        Next
+        strWk &= vbCrLf
+        For Ii As Integer = 0 To Me.Grd.Items.Count - 1
+            ' Mode 1 copies every row. Mode 2 copies only the selected rows.
+            If intMode = 1 OrElse Me.Grd.SelectedIndices.Contains(Ii) Then
+                For Jj As Integer = 0 To Me.Grd.Columns.Count - 1
+                    If Jj > 0 Then strWk &= vbTab
+                    strWk &= Me.Grd.Items(Ii).SubItems(Jj).Text
+                Next
+                strWk &= vbCrLf
+            End If
+        Next
+        Clipboard.SetText(strWk)
+    End Sub
+
+    Private Function IniFileWrite() As Boolean
+        Dim strFilePath As String = String.Empty
+
+        Try
+            ' The settings file sits next to the executable and has the same base name.
+            strFilePath = Path.Combine(Application.StartupPath _
+                                      , Path.GetFileNameWithoutExtension(Application.ExecutablePath) & ".ini")
+            ' The line order here is the format IniFileRead expects: check string, server,
+            ' database, user, password, width, height, folder.
+            Using sw As New StreamWriter(strFilePath, False)
+                ' The check string is encrypted with the host name as key, so the file is rejected
+                ' when read on another host.
+                sw.WriteLine(Me.GetEncryptString(Me.m_ChekString, Dns.GetHostName))
+                sw.WriteLine(Me.m_strSvrName)
+                sw.WriteLine(Me.m_strDbName)
+                sw.WriteLine(Me.m_strUsrName)
+                sw.WriteLine(Me.m_strPassword)
+                Select Case Me.WindowState
+                    Case FormWindowState.Maximized
+                        ' A width of "0" marks the maximized state. The height line is still
+                        ' written to keep the later line positions.
+                        sw.WriteLine("0")
+                        sw.WriteLine("0")
+                    Case FormWindowState.Normal
+                        sw.WriteLine(Me.Width)
+                        sw.WriteLine(Me.Height)
+                    Case FormWindowState.Minimized
+                        ' When minimized, the default size is saved instead, so the next start
+                        ' does not open at the minimized size.
+                        sw.WriteLine(Me.DefaultSize.Width)
+                        sw.WriteLine(Me.DefaultSize.Height)
+                End Select
+
+                If Me.m_ofd Is Nothing Then
+                    sw.WriteLine(String.Empty)
+                Else
+                    sw.WriteLine(m_ofd.InitialDirectory)
+                End If
+                sw.Close()
+            End Using
+            Return True
+        Catch ex As Exception
+            MsgBox("It failed to write configuration file." & vbCrLf & strFilePath, MsgBoxStyle.OkOnly, "Confirmation")
+            Return False
+        End Try
+    End Function
+
+    Private Function IniFileRead() As Boolean
+        Dim strFilePath As String = String.Empty
+
+        Try
+            strFilePath = Path.Combine(Application.StartupPath _
+                                  , Path.GetFileNameWithoutExtension(Application.ExecutablePath) & ".ini")
+            ' A missing file counts as success after the notice. It is treated as a first run with
+            ' empty settings.
+            If Not File.Exists(strFilePath) Then
+                Using Caution As New FrmCaution
+                    Caution.ShowDialog()
+                    Caution.Dispose()
+                End Using
+                Return True
+            End If
+
+            ' A file with fewer than eight lines throws on indexing and ends in the catch,
+            ' returning False.
+            Dim lineofINI() As String = File.ReadAllLines(strFilePath)
+            ' A check string that fails to decrypt to the expected value rejects the whole file,
+            ' and no setting is applied.
+            If Me.GetDecryptString(lineofINI(0), Dns.GetHostName) <> Me.m_ChekString Then Return False
+
+            Me.m_strSvrName = lineofINI(1)
+            Me.m_strDbName = lineofINI(2)
+            Me.m_strUsrName = lineofINI(3)
+            Me.m_strPassword = lineofINI(4)
+            ' A width of "0" means maximized, and the height line is ignored.
+            If lineofINI(5) = "0" Then
+                Me.WindowState = FormWindowState.Maximized
+            Else
+                Me.Width = CInt(lineofINI(5))
+                Me.Height = CInt(lineofINI(6))
+            End If
+            If lineofINI(7) <> String.Empty Then Me.m_ofd.InitialDirectory = lineofINI(7)
+            ' The credit button and menu are hidden only after a file has loaded fully.
+            Me.btnCredit.Visible = False
+            Me.tsmCredit.Visible = False
+
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    Private Sub AnalyzeObjects(ByRef Doc As ReportDocument)
+        If Me.m_blnCancel Then Return
+
+        ' Counter indexes match grid column indexes, because AnalyzeSub writes counter i to column
+        ' i.
+        For Each scCr As Section In Doc.ReportDefinition.Sections
+            Try
+                ' Cancellation is checked at every level. Returning early also skips the table and
+                ' data definition counts below.
+                If Me.m_blnCancel Then Return
+                For Each coCr As ReportObject In scCr.ReportObjects
+                    Try
+                        If Me.m_blnCancel Then Return
+
+                        Select Case coCr.Kind
+                            Case ReportObjectKind.LineObject
+                                Dim loWk As LineObject = CType(coCr, LineObject)
+                                Me.m_dcmColCnt(12) += 1
+                                ' This counts lines that end in a different section than the one
+                                ' they start in.
+                                If loWk.EndSectionName <> scCr.Name Then
+                                    Me.m_dcmColCnt(13) += 1
+                                End If
+                                ' A line with equal left/right and equal top/bottom counts as
+                                ' vertical only.
+                                If loWk.Left = loWk.Right Then
+                                    RefreshSts("Vertical line:" & loWk.Name)
+                                    Me.m_dcmColCnt(14) += 1
+                                ElseIf loWk.Top = loWk.Bottom Then
+                                    RefreshSts("horizontal line:" & loWk.Name)
+                                    Me.m_dcmColCnt(15) += 1
+                                End If
+                                loWk = Nothing
+                            Case ReportObjectKind.BoxObject
+                                Dim boWk As BoxObject = CType(coCr, BoxObject)
+                                RefreshSts("BoxObject:" & boWk.Name)
+                                Me.m_dcmColCnt(16) += 1
+                                boWk = Nothing
+                            Case ReportObjectKind.TextObject
+                                Dim toWk As TextObject = CType(coCr, TextObject)
+                                RefreshSts("TextObject:" & toWk.Name)
+                                Me.m_dcmColCnt(17) += 1
+                                toWk = Nothing
+                            Case ReportObjectKind.FieldHeadingObject
+                                Dim fhWk As FieldHeadingObject = CType(coCr, FieldHeadingObject)
+                                RefreshSts("FieldHeadingObject:" & fhWk.Name)
+                                Me.m_dcmColCnt(18) += 1
+                                fhWk = Nothing
+                            Case ReportObjectKind.FieldObject
+                                Dim foWk As FieldObject = CType(coCr, FieldObject)
+                                RefreshSts("FieldObject:" & foWk.Name)
+                                Me.m_dcmColCnt(19) += 1
+                                foWk = Nothing
+                            Case ReportObjectKind.SubreportObject
+                                Dim soWk As SubreportObject = CType(coCr, SubreportObject)
+                                RefreshSts("SubreportObject:" & soWk.Name)
+                                Me.m_dcmColCnt(20) += 1
+                                Dim rdStmp As ReportDocument = Nothing
+                                Dim exSub As Exception = Nothing
+                                ' Fetching the subreport is tried up to four times. Only the last
+                                ' failure is rethrown, into the per-object handler that asks the
+                                ' user.
+                                For Ii As Integer = 0 To 3
+                                    Try
+                                        rdStmp = Doc.Subreports.Item(soWk.SubreportName)
+                                        exSub = Nothing
+                                        Exit For
+                                    Catch ex As Exception
+                                        exSub = ex
+                                    End Try
+                                Next
+                                If exSub IsNot Nothing Then Throw exSub
+                                ' The subreport is analysed into the same counters, so its
+                                ' objects, tables and fields add to the main report's totals.
+                                Call AnalyzeObjects(rdStmp)
+                                soWk = Nothing
+                                rdStmp = Nothing
+                            Case ReportObjectKind.BlobFieldObject
+                                RefreshSts("BlobFieldObject:" & coCr.Name)
+                                Me.m_dcmColCnt(21) += 1
+                            Case ReportObjectKind.ChartObject
+                                RefreshSts("ChartObject:" & coCr.Name)
+                                Me.m_dcmColCnt(22) += 1
+                            Case ReportObjectKind.CrossTabObject
+                                RefreshSts("CrossTabObject:" & coCr.Name)
+                                Me.m_dcmColCnt(23) += 1
+                            Case ReportObjectKind.MapObject
+                                RefreshSts("MapObject:" & coCr.Name)
+                                Me.m_dcmColCnt(24) += 1
+                            Case ReportObjectKind.OlapGridObject
+                                RefreshSts("OlapGridObject:" & coCr.Name)
+                                Me.m_dcmColCnt(25) += 1
+                            Case ReportObjectKind.PictureObject
+                                RefreshSts("PictureObject:" & coCr.Name)
+                                Me.m_dcmColCnt(26) += 1
+                        End Select
+                        ' The total is counted for every object that gets past the Select,
+                        ' including kinds not listed there.
+                        Me.m_dcmColCnt(11) += 1
+                    Catch ex As Exception
+                        If MsgBox(ex.Message _
+               & vbCrLf & "Documrent:" & Doc.Name _
+               & vbCrLf & "Section:" & scCr.Name _
+               & vbCrLf & "Object:" & coCr.Name _
+                           & vbCrLf & "Do you want to continue this still processing?" _
+                           & vbCrLf, MsgBoxStyle.YesNo, "Confirmation") = MsgBoxResult.No Then
+                            ' Answering No stops the loops at their next cancel check.
+                            Me.m_blnCancel = True
+                        End If
+                    End Try
+                Next
+                RefreshSts("Section:" & scCr.Name)
+                ' A section is counted only if its object loop ends without an exception escaping.
+                Me.m_dcmColCnt(4) += 1
+            Catch ex As Exception
+                If MsgBox(ex.Message _
+           & vbCrLf & "Documrent:" & Doc.Name _
+                       & vbCrLf & "Section:" & scCr.Name _
+                       & vbCrLf & "Do you want to continue this still processing?" _
+                       & vbCrLf, MsgBoxStyle.YesNo, "Confirmation") = MsgBoxResult.No Then
+                    Me.m_blnCancel = True
+                End If
+            End Try
+        Next
+
+        ' These are added, not assigned, because the recursion for subreports accumulates into
+        ' them.
+        Me.m_dcmColCnt(2) += Doc.Database.Tables.Count
+        For Each Ix As Table In Doc.Database.Tables
+            RefreshSts("Table:" & Ix.Name)
+            Me.m_dcmColCnt(3) += Ix.Fields.Count
+        Next
+        Me.m_dcmColCnt(5) += Doc.DataDefinition.Groups.Count
+        Me.m_dcmColCnt(6) += Doc.DataDefinition.SortFields.Count
+        Me.m_dcmColCnt(7) += Doc.DataDefinition.FormulaFields.Count
+        Me.m_dcmColCnt(8) += Doc.DataDefinition.ParameterFields.Count
+        Me.m_dcmColCnt(9) += Doc.DataDefinition.RunningTotalFields.Count
+        Me.m_dcmColCnt(10) += Doc.DataDefinition.SQLExpressionFields.Count
+
+    End Sub
+
+    Private Sub AnalyzeSub(ByVal intRow As Integer)
+        Try
+            Me.m_blnCancel = False
+            ' Columns 46 to 49 hold start time, end time, status and error text.
+            GrdSetText(intRow, 46, Now.ToString("HH:mm:ss"))
+            GrdSetText(intRow, 47, String.Empty)
+            GrdSetText(intRow, 48, "During the analysis")
+            GrdSetText(intRow, 49, String.Empty)
+            ' Counters are cleared per row, and subreport recursion adds to them.
+            Array.Clear(Me.m_dcmColCnt, 0, Me.m_dcmColCnt.Length)
+
+            Dim strFilePath As String = GrdGetText(intRow, 1)
+            Dim Doc As New ReportDocument
+            Dim rd As cr.Report = Nothing
+            Try
+                RefreshSts("It is being read the file:" & strFilePath)
+                Doc.Load(strFilePath)
+
+                Call AnalyzeObjects(Doc)
+
+                rd = Me.m_CRApp.OpenReport(strFilePath, 1)
+                Call AnalyzeReport(rd, rd)
+
+                ' Counters 0 and 1 are skipped because columns 0 and 1 hold the row number and
+                ' file path. Zero counts stay blank.
+                For Ii As Integer = 2 To Me.m_dcmColCnt.Length - 1
+                    If Me.m_dcmColCnt(Ii) > 0 Then
+                        GrdSetText(intRow, Ii, Me.m_dcmColCnt(Ii).ToString("#,##0"))
+                    End If
+                Next
+
+                ' Column 45 is counter 44 as a percentage of counter 43, for example 6 of 8 gives
+                ' 75.00. A zero base shows 100.00 and avoids division by zero.
+                If Me.m_dcmColCnt(43) = 0 Then
+                    GrdSetText(intRow, 45, CStr(CDec("100.00")))
+                Else
+                    With Me
+                        .GrdSetText(intRow, 45, CStr(CType(((Me.m_dcmColCnt(44) / Me.m_dcmColCnt(43)) * 100).ToString("##0.00"), Decimal)))
+                    End With
+                End If
+
+                'Get the page margin property
+                Dim strPageSize As String = String.Empty
+                If Doc.PrintOptions.PaperSize = PaperSize.DefaultPaperSize Then
+                    strPageSize = Me.m_defPrt.PrinterSettings.DefaultPageSettings.PaperSize.ToString & "(Default)"
+                Else
+                    strPageSize = Doc.PrintOptions.PaperSize.ToString
+                End If
+                ' Only the name after the last dot is kept, upper-cased, with "PAPER" removed. For
+                ' example, "PaperA4" becomes "A4".
+                strPageSize = strPageSize.Split("."c).Last().ToUpper.Replace("PAPER", "")
+
+                Dim strYoko As String = String.Empty
+                If Doc.PrintOptions.PaperOrientation = PaperOrientation.DefaultPaperOrientation Then
+                    If Me.m_defPrt.PrinterSettings.DefaultPageSettings.Landscape Then
+                        strYoko = "Horizonral(Default)"
+                    Else
+                        strYoko = "Vartical(Default)"
+                    End If
+                ElseIf Doc.PrintOptions.PaperOrientation = PaperOrientation.Landscape Then
+                    strYoko = "Horizonral"
+                Else
+                    strYoko = "Vartical"
+                End If
+                GrdSetText(intRow, 31, strPageSize & "/" & strYoko)
+                ' Margins are in twips. Dividing by 567 (about 1440 per inch / 2.54) gives
+                ' centimetres, so 1134 shows as 2.00.
+                Call Me.GrdSetText(intRow, 32, (Doc.PrintOptions.PageMargins.topMargin / 567).ToString("#,##0.00"))
+                Call Me.GrdSetText(intRow, 33, (Doc.PrintOptions.PageMargins.bottomMargin / 567).ToString("#,##0.00"))
+                Call Me.GrdSetText(intRow, 34, (Doc.PrintOptions.PageMargins.leftMargin / 567).ToString("#,##0.00"))
+                Call Me.GrdSetText(intRow, 35, (Doc.PrintOptions.PageMargins.rightMargin / 567).ToString("#,##0.00"))
+
+                'Get the file property
+                GrdSetText(intRow, 29, File.GetCreationTime(strFilePath).ToString)
+                GrdSetText(intRow, 30, File.GetLastWriteTime(strFilePath).ToString)
+                'Get the cr property
+                Dim DocProp As New dso.OleDocumentPropertiesClass
+                ' The summary properties are opened read-only when there is no write access to the
+                ' file.
+                DocProp.Open(strFilePath, True, dso.dsoFileOpenOptions.dsoOptionOpenReadOnlyIfNoWriteAccess)
+                GrdSetText(intRow, 27, DocProp.SummaryProperties.RevisionNumber)
+                GrdSetText(intRow, 28, CStr(DocProp.SummaryProperties.TotalEditTime))
+                DocProp.Close(False)
+                DocProp = Nothing
+
+                GrdSetText(intRow, 47, Now.ToString("HH:mm:ss"))
+                GrdSetText(intRow, 48, "Completion")
+                GrdSetText(intRow, 49, String.Empty)
+                RefreshSts("Has completed.""" & GrdGetText(intRow, 1) & """")
+            Catch ex As Exception
+                GrdSetText(intRow, 49, ex.Message)
+            End Try
+            ' This runs whether or not the analysis failed.
+            Me.m_CRApp.CanClose()
+            rd = Nothing
+
+            Doc.Close()
+            Doc.Dispose()
+            Doc = Nothing
+
+            ' Invoke runs the renumbering on the thread that owns the grid.
+            Call Grd.Invoke(New Action(Sub() GrdRenumber(0)))
+        Catch ex As Exception
+            GrdSetText(intRow, 49, ex.Message)
+            ' Grid sort and copy are re-enabled after an unexpected failure.
+            Me.m_blnEventEnabled = True
+        End Try
+
+    End Sub
+
+
+End Class

@@ -1,0 +1,222 @@
+Partial Public Class FrmCrResizer
+    Inherits System.Windows.Forms.Form
+
+#Region " グリッドのコピー処理 "
+    Private Sub Grd_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Grd.KeyDown
+        '時短用設定有効ならば処理を行う
+        If m_blnEventEnabled = False Then Exit Sub
+
+        ' KeyID 0 means no copy, 1 copies every row and 2 copies only the selected rows.
+        Dim KeyID As Integer = 0
+        ' Ctrl+Alt+C must be tested before plain Ctrl+C, because the Ctrl+C test below also
+        ' matches when Alt is held and would turn a copy-all into a copy-selected.
+        If sender Is tsmCopyAll OrElse (e.KeyCode = Keys.C AndAlso e.Control AndAlso e.Alt) Then
+            ''' CTRL+ALT+Cは全コピーに割り当て
+            KeyID = 1
+
+        ElseIf sender Is tsmCopySelection OrElse (e.KeyCode = Keys.C AndAlso e.Control) Then
+            ''' CTRL+Cは選択コピーに割り当て
+            KeyID = 2
+
+        End If
+        If KeyID = 0 Then Exit Sub
+        Dim Copystr As String = String.Empty
+
+        ''カラムヘッダー
+        For j As Integer = 0 To Grd.Columns.Count - 1
+            If j > 0 Then Copystr &= vbTab
+            Copystr &= Grd.Columns(j).Text
+        Next
+        ' The header row is always written, so an empty selection still copies one header line.
+        Copystr &= vbCrLf
+
+        ''Grd本体
+        For i As Integer = 0 To Grd.Items.Count - 1
+            ' Rows keep their grid order whatever order they were selected in.
+            If KeyID = 1 OrElse Grd.SelectedIndices.Contains(i) Then
+                For j As Integer = 0 To Grd.Columns.Count - 1
+                    If j > 0 Then Copystr &= vbTab
+                    ' Each item needs at least as many subitems as the grid has columns, or this
+                    ' indexing throws.
+                    Copystr &= Grd.Items(i).SubItems(j).Text
+                Next
+                Copystr &= vbCrLf
+            End If
+        Next
+        ' Copystr always holds at least the header's line break, so SetText is never handed an
+        ' empty string.
+        Clipboard.SetText(Copystr)
+    End Sub
+
+#End Region
+
+#Region " iniファイル書き込み・読み込み "
+    ''' <summary>
+    ''' <para>コントロールをiniファイルに書き込み</para>
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private Function IniFileWrite() As Boolean
+        Dim IniFilePath As String = String.Empty
+        Try
+            'アプリケーションのスタートアッププスとゲット＋ファイル名をiniに書き換える
+            '直下にある名前をファイル名取得"CrystalReportPageResize.exe"部分を切り出して任意のini名に置き換え".ini"を連結する
+            IniFilePath = IO.Path.Combine(Application.StartupPath, IO.Path.GetFileNameWithoutExtension(Application.ExecutablePath) & ".ini")
+            ' Passing False replaces the whole file on every save.
+            Using sw As New IO.StreamWriter(IniFilePath, False)
+                ' IniFileRead reads these lines by position (0 to 31), so any line added, removed
+                ' or moved here must be matched there. This first line is accepted on reading only
+                ' if it decrypts with the current host name back to m_ChekString.
+                sw.WriteLine(Me.GetEncryptString(m_ChekString, System.Net.Dns.GetHostName))
+                sw.WriteLine(rdoBig1.Checked.ToString)
+                sw.WriteLine(rdoBig2.Checked.ToString)
+                sw.WriteLine(rdoBig3.Checked.ToString)
+                sw.WriteLine(rdoSmall1.Checked.ToString)
+                sw.WriteLine(rdoSmall2.Checked.ToString)
+                sw.WriteLine(rdoSmall3.Checked.ToString)
+                sw.WriteLine(rdoDirectSet.Checked.ToString)
+                sw.WriteLine(NumHorizontal.Value.ToString)
+                sw.WriteLine(numVertical.Value.ToString)
+                sw.WriteLine(rdoFontZoom.Checked.ToString)
+                sw.WriteLine(rdoFontDirect.Checked.ToString)
+                sw.WriteLine(rdoFontSize.Checked.ToString)
+                sw.WriteLine(numFontZoom.Value.ToString)
+                sw.WriteLine(TxtPoint.Text.ToString)
+                sw.WriteLine(chkFont.Checked.ToString)
+                sw.WriteLine(btnFont.Text.ToString)
+                sw.WriteLine(cmbPaperSize.Text.ToString)
+                sw.WriteLine(cmbPaperOrient.Text.ToString)
+                sw.WriteLine(rdoOutAuto.Checked.ToString)
+                sw.WriteLine(rdoOutManual.Checked.ToString)
+                sw.WriteLine(txtOutPath.Text.ToString)
+                sw.WriteLine(chkOverWrite.Checked.ToString)
+                sw.WriteLine(txtPrefixLeft.Text.ToString)
+                sw.WriteLine(txtPrefixRight.Text.ToString)
+                sw.WriteLine(m_strSvrName)
+                sw.WriteLine(m_strDbName)
+                sw.WriteLine(m_strUsrName)
+                sw.WriteLine(m_strPassword)
+                'ウィンドウ状態を保持
+                Select Case WindowState
+                    '保存時に最大化してたら
+                    Case FormWindowState.Maximized
+                        ' A width of "0" tells IniFileRead to restore the window maximized. Height
+                        ' is written as well so that the later lines keep their positions.
+                        sw.WriteLine("0")
+                        sw.WriteLine("0")
+                        '保存時に通常ウィンドウなら
+                    Case FormWindowState.Normal
+                        sw.WriteLine(Me.Width)
+                        sw.WriteLine(Me.Height)
+                        '保存時に最小化ならデフォルトサイズで
+                    Case FormWindowState.Minimized
+                        ' A minimized window saves the default size, so restoring does not bring
+                        ' back minimized dimensions.
+                        sw.WriteLine(DefaultSize.Width)
+                        sw.WriteLine(DefaultSize.Height)
+                End Select
+                ' A line is always written, empty when there is no dialog, so the file keeps 32
+                ' lines.
+                If m_ofd Is Nothing Then sw.WriteLine(String.Empty) Else sw.WriteLine(m_ofd.InitialDirectory)
+
+
+                sw.Close()
+            End Using
+            Return True
+        Catch ex As Exception
+            MsgBox("It failed to write configuration file." & vbCrLf & IniFilePath, , "Confirmation")
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' <para>iniファイルからコントロールに設定を反映</para>
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private Function IniFileRead() As Boolean
+        'ファイルへのパスを取得
+        Dim IniFilePath As String = String.Empty
+
+        ' Any failure, including a file with too few lines or a value outside a control's range,
+        ' returns False, and the controls set before that point keep their new values.
+        Try
+            '直下にある名前をファイル名取得"CrystalReportPageResize.exe"部分を切り出して任意のini名に置き換え".ini"を連結する
+            IniFilePath = IO.Path.Combine(Application.StartupPath, IO.Path.GetFileNameWithoutExtension(Application.ExecutablePath) & ".ini")
+
+            'ファイルが存在すれば内容を読み込んでフォーム上に再現する
+            If IO.File.Exists(IniFilePath) Then
+
+                'ファイルの内容を配列へ
+                Dim IniFileContent() As String = IO.File.ReadAllLines(IniFilePath)
+
+                ' A mismatched first line returns False before any control is changed.
+                If Not GetDecryptString(IniFileContent(0), System.Net.Dns.GetHostName) = m_ChekString Then Return False
+
+                'チェックボックス
+                rdoBig1.Checked = CBool(IniFileContent(1))
+                ' Checking a radio button unchecks the others in its group, so if a file marks
+                ' more than one as True, the one set last wins.
+                rdoBig2.Checked = CBool(IniFileContent(2))
+                rdoBig3.Checked = CBool(IniFileContent(3))
+                rdoSmall1.Checked = CBool(IniFileContent(4))
+                rdoSmall2.Checked = CBool(IniFileContent(5))
+                rdoSmall3.Checked = CBool(IniFileContent(6))
+                rdoDirectSet.Checked = CBool(IniFileContent(7))
+                ' The values are saved as Decimal text. CInt rounds them, so "2.5" becomes 2 and
+                ' "3.5" becomes 4. NumericUpDown throws if the result is outside its Minimum to
+                ' Maximum range.
+                NumHorizontal.Value = CInt(IniFileContent(8))
+                numVertical.Value = CInt(IniFileContent(9))
+                rdoFontZoom.Checked = CBool(IniFileContent(10))
+                rdoFontDirect.Checked = CBool(IniFileContent(11))
+                rdoFontSize.Checked = CBool(IniFileContent(12))
+                numFontZoom.Value = CInt(IniFileContent(13))
+                TxtPoint.Text = IniFileContent(14)
+                chkFont.Checked = CBool(IniFileContent(15))
+                btnFont.Text = IniFileContent(16)
+                cmbPaperSize.Text = IniFileContent(17)
+                cmbPaperOrient.Text = IniFileContent(18)
+                rdoOutAuto.Checked = CBool(IniFileContent(19))
+                rdoOutManual.Checked = CBool(IniFileContent(20))
+                txtOutPath.Text = IniFileContent(21)
+                chkOverWrite.Checked = CBool(IniFileContent(22))
+                txtPrefixLeft.Text = IniFileContent(23)
+                txtPrefixRight.Text = IniFileContent(24)
+                m_strSvrName = IniFileContent(25)
+                m_strDbName = IniFileContent(26)
+                m_strUsrName = IniFileContent(27)
+                m_strPassword = IniFileContent(28)
+                ' "0" is the maximized marker written by IniFileWrite. In that case the height
+                ' line is read but not used.
+                If IniFileContent(29) = "0" Then
+                    WindowState = FormWindowState.Maximized
+                Else
+                    'フォームの大きさ
+                    Me.Width = CInt(IniFileContent(29))
+                    Me.Height = CInt(IniFileContent(30))
+                End If
+                'フォルダオープンの初期場所
+                If Not IniFileContent(31) = String.Empty Then
+                    'ファイルダイアログ既定のフォルダ設定
+                    m_ofd.InitialDirectory = IniFileContent(31)
+                End If
+
+                '間違ったので廃止（1.4.8.0)
+                btnCredit.Visible = False
+                tsmCredit.Visible = False
+            Else
+                ' When there is no settings file, the caution form is shown and the method still
+                ' returns True.
+                Using frm As New FrmCaution
+                    frm.ShowDialog()
+                    frm.Dispose()
+                End Using
+            End If
+
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+#End Region
+
+End Class
