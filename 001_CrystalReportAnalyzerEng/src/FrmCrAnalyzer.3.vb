@@ -24,7 +24,7 @@ Partial Public Class FrmCrAnalyzer
         For Ii As Integer = 0 To Me.Grd.Items.Count - 1
             ' Text columns sort by their raw text. Every other column is treated as a number.
             Select Case CType(e.Column, m_ColIdx)
-                Case m_ColIdx.Nm, m_ColIdx.Ppi, m_ColIdx.St, m_ColIdx.Ed, m_ColIdx.Sts, m_ColIdx.Cmt
+                Case m_ColIdx.Nm, m_ColIdx.DtCre, m_ColIdx.DtUpd, m_ColIdx.Ppi, m_ColIdx.St, m_ColIdx.Ed, m_ColIdx.Sts, m_ColIdx.Cmt
                     strCopy = Me.Grd.Items(Ii).SubItems(e.Column).Text
                 Case Else
                     ' Zero counts are left blank, so a blank sorts as ten spaces, ahead of any

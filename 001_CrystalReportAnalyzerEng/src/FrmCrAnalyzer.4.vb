@@ -470,7 +470,7 @@ Partial Public Class FrmCrAnalyzer
 
     Private Sub tsmCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmCopySelection.Click, tsmCopyAll.Click
         ' Both copy menu items go through the grid's key handler with no key arguments.
-        Grd_KeyDown(sender, Nothing)
+        Grd_KeyDown(sender, New KeyEventArgs(Keys.None))
     End Sub
 
     Private Sub RefreshSts(ByVal strText As String)

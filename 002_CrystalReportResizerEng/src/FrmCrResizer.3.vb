@@ -456,8 +456,6 @@ Partial Public Class FrmCrResizer
         Try
             m_blnEventEnabled = False
 
-            If m_blnEventEnabled = False Then Exit Sub
-            m_blnEventEnabled = False
             If IO.Directory.Exists(txtOutPath.Text) Then
                 System.Diagnostics.Process.Start(txtOutPath.Text)
             Else

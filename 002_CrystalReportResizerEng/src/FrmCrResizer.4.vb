@@ -48,6 +48,62 @@ Partial Public Class FrmCrResizer
         Clipboard.SetText(Copystr)
     End Sub
 
+    Private Sub tsmCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmCopySelection.Click, tsmCopyAll.Click
+        ' Both copy menu items go through the grid's key handler with key arguments that carry no key.
+        Grd_KeyDown(sender, New KeyEventArgs(Keys.None))
+    End Sub
+
+#End Region
+
+#Region " スレッドからのコントロール操作 "
+    Private Sub RefreshSts(ByVal strText As String)
+        ' The conversion runs on a worker thread, so the status bar is set on the UI thread.
+        If InvokeRequired Then Invoke(New Action(Of String)(AddressOf RefreshSts), strText) : Return
+        tss1.Text = strText
+        SS.Refresh()
+    End Sub
+
+    Private Sub GrdSetText(ByVal intRow As Integer, ByVal intCol As Integer, ByVal strText As String)
+        If InvokeRequired Then Invoke(New Action(Of Integer, Integer, String)(AddressOf GrdSetText), intRow, intCol, strText) : Return
+        Grd.Items(intRow).SubItems(intCol).Text = strText
+    End Sub
+
+    Private Function GrdGetText(ByVal intRow As Integer, ByVal intCol As Integer) As String
+        If InvokeRequired Then Return CStr(Invoke(New Func(Of Integer, Integer, String)(AddressOf GrdGetText), intRow, intCol))
+        Return Grd.Items(intRow).SubItems(intCol).Text
+    End Function
+
+    ''' <summary>
+    ''' The overwrite question asked from the worker thread: Yes/No on the UI thread.
+    ''' </summary>
+    Private Function MsgBoxReturn(ByVal strMessage As String) As DialogResult
+        If InvokeRequired Then Return CType(Invoke(New Func(Of String, DialogResult)(AddressOf MsgBoxReturn), strMessage), DialogResult)
+        Return MessageBox.Show(Me, strMessage, "Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+    End Function
+
+    Public Sub MyClock(ByVal sender As Object)
+        ' Each tick paints the wait labels, then moves the last colour and size to the front, so
+        ' the pattern appears to move.
+        If InvokeRequired Then Invoke(New Action(Of Object)(AddressOf MyClock), New Object() {Me}) : Return
+        pnlWait.SuspendLayout()
+        For intIdx As Integer = 0 To m_lstColors.Count - 1
+            m_lblWaits(intIdx).BackColor = m_lstColors(intIdx)
+            m_lblWaits(intIdx).Size = New Size(m_lstSizes(intIdx), m_lstSizes(intIdx))
+        Next
+        pnlWait.ResumeLayout()
+
+        SyncLock m_lstColors
+            Dim clr As Color = m_lstColors(m_lstColors.Count - 1)
+            m_lstColors.RemoveAt(m_lstColors.Count - 1)
+            m_lstColors.Insert(0, clr)
+        End SyncLock
+
+        SyncLock m_lstSizes
+            Dim intSize As Integer = m_lstSizes(m_lstSizes.Count - 1)
+            m_lstSizes.RemoveAt(m_lstSizes.Count - 1)
+            m_lstSizes.Insert(0, intSize)
+        End SyncLock
+    End Sub
 #End Region
 
 #Region " iniファイル書き込み・読み込み "

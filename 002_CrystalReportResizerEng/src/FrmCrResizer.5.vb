@@ -677,4 +677,46 @@ Partial Public Class FrmCrResizer
         'Returns string which changed the array of the byte after the encryption to Base64String 
         Return Convert.ToBase64String(ciphertextBytes)
     End Function
+    ''' <summary>
+    ''' String character decryption
+    ''' </summary>
+    ''' <param name="sourceString">Character string after the encryption (Base64)</param>
+    ''' <param name="password">The key string it was encrypted with</param>
+    ''' <returns>Original character string (Plain-text)</returns>
+    ''' <remarks></remarks>
+    Private Function GetDecryptString(ByVal sourceString As String, ByVal password As String) As String
+        Dim key() As Byte = Nothing
+        Dim vector() As Byte = Nothing
+
+        'The same key and vector as GetEncryptString for the same password
+        Dim rm As New RijndaelManaged()
+        GenerateKeyFromPassword(password, rm.KeySize, key, rm.BlockSize, vector)
+        rm.Key = key
+        rm.IV = vector
+
+        'It is execution of the decryption
+        Dim ciphertextBytes() As Byte = Convert.FromBase64String(sourceString)
+        Dim decryptor As ICryptoTransform = rm.CreateDecryptor()
+        Dim plaintextBytes() As Byte = decryptor.TransformFinalBlock(ciphertextBytes, 0, ciphertextBytes.Length)
+        decryptor.Dispose()
+
+        Return Encoding.UTF8.GetString(plaintextBytes)
+    End Function
+    ''' <summary>
+    ''' The key and vector made from the password
+    ''' </summary>
+    ''' <param name="password">The key string</param>
+    ''' <param name="keySize">Key size in bits</param>
+    ''' <param name="key">The key made</param>
+    ''' <param name="blockSize">Block size in bits</param>
+    ''' <param name="iv">The vector made</param>
+    ''' <remarks>The same password always gives the same key and vector.</remarks>
+    Private Sub GenerateKeyFromPassword(ByVal password As String, ByVal keySize As Integer, ByRef key() As Byte, ByVal blockSize As Integer, ByRef iv() As Byte)
+        Dim salt As Byte() = Encoding.UTF8.GetBytes("TaroExample")
+        Dim deriveBytes As New Rfc2898DeriveBytes(password, salt)
+        deriveBytes.IterationCount = 1000
+
+        key = deriveBytes.GetBytes(keySize \ 8)
+        iv = deriveBytes.GetBytes(blockSize \ 8)
+    End Sub
 End Class
