@@ -89,15 +89,20 @@ Friend Module Harness
     Friend Function Samples(ByVal ParamArray names() As String) As String()
         Dim dir As String = Path.Combine(Path.GetTempPath, "crtest" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(dir)
-        Dim src As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until Directory.Exists(Path.Combine(src, "stubs", "samples"))
-            src = Path.GetDirectoryName(src)
-        Loop
         Return names.Select(Function(n)
                                 Dim strFile As String = Path.Combine(dir, n)
-                                File.Copy(Path.Combine(src, "stubs", "samples", n), strFile)
+                                File.Copy(InRepo("stubs", "samples", n), strFile)
                                 Return strFile
                             End Function).ToArray
+    End Function
+
+    ''' <summary>A path in the repository the tests were built in.</summary>
+    Friend Function InRepo(ByVal ParamArray parts() As String) As String
+        Dim strRoot As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until Directory.Exists(Path.Combine(strRoot, "stubs"))
+            strRoot = Path.GetDirectoryName(strRoot)
+        Loop
+        Return Path.Combine({strRoot}.Concat(parts).ToArray)
     End Function
 
     ''' <summary>The settings file the forms read and write beside the running executable.</summary>
