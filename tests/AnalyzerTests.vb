@@ -71,7 +71,7 @@ Public Class AnalyzerTests
         Grid(m_frm).SelectedIndices.Clear()
         Grid(m_frm).SelectedIndices.Add(2)
         Click(m_frm, "btnFileUpDown_Click", "btnFileUp")
-        Assert.Equal(files(1), Cell(2, 1))
+        Assert.Equal({third, files(1)}, {Cell(1, 1), Cell(2, 1)})
         Assert.Equal("2", Cell(1, 0))
         Click(m_frm, "btnFileUpDown_Click", "btnFileUp")
         Click(m_frm, "btnFileUpDown_Click", "tsmFileUp")

@@ -203,7 +203,6 @@ Partial Public Class FrmCrResizer
 
 #Region "File up, down (btnFileUpDown)"
     Private Sub btnFileUpDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFileUp.Click, btnFileDown.Click, tsmFileUp.Click, tsmFileDown.Click
-        Me.pnlWait.Visible = True
         If Me.m_blnEventEnabled = False Then Exit Sub
 
         Try

@@ -35,8 +35,8 @@ Partial Class FrmCrViewerRiz
         Me.spl.Name = "spl"
         Me.spl.Panel1.Controls.Add(Me.crvBefore)
         Me.spl.Panel2.Controls.Add(Me.crvAfter)
-        Me.spl.Size = New System.Drawing.Size(1196, 713)
-        Me.spl.SplitterDistance = 596
+        Me.spl.Size = New System.Drawing.Size(996, 713)
+        Me.spl.SplitterDistance = 496
         Me.spl.TabIndex = 0
         '
         'crvBefore
@@ -69,7 +69,7 @@ Partial Class FrmCrViewerRiz
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1208, 725)
+        Me.ClientSize = New System.Drawing.Size(1008, 725)
         Me.Controls.Add(Me.spl)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "FrmCrViewerRiz"
