@@ -463,7 +463,7 @@ Partial Public Class FrmCrResizer
             End If
 
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         Finally
             m_blnEventEnabled = True
         End Try
