@@ -217,7 +217,7 @@ Partial Public Class FrmCrAnalyzer
                 Me.Grd.EndUpdate()
             End If
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         Finally
             Me.m_blnEventEnabled = True
         End Try
@@ -313,7 +313,7 @@ Partial Public Class FrmCrAnalyzer
             Me.Grd.EndUpdate()
             Me.Grd.Select()
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         Finally
             Me.m_blnEventEnabled = True
         End Try
@@ -380,7 +380,7 @@ Partial Public Class FrmCrAnalyzer
                     Me.m_strDbName.Trim, Me.m_strUsrName.Trim, Me.m_strPassword.Trim)
             End If
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         Finally
             Me.m_blnEventEnabled = True
         End Try
@@ -563,7 +563,7 @@ Partial Public Class FrmCrAnalyzer
                 MsgBox("It has been registered.", MsgBoxStyle.Information, "Confirmation")
             End If
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         Finally
             Me.m_blnEventEnabled = True
         End Try

@@ -193,7 +193,7 @@ Partial Public Class FrmCrResizer
             End If
 
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         Finally
             Me.m_blnEventEnabled = True
         End Try
@@ -274,7 +274,7 @@ Partial Public Class FrmCrResizer
             Grd.Select()
 
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         Finally
             Me.m_blnEventEnabled = True
         End Try

@@ -47,7 +47,7 @@ Partial Public Class FrmCrResizer
                 m_FrmCrViewer.Preview(strOldPath, strNewPath, m_strSvrName.Trim, m_strDbName.Trim, m_strUsrName.Trim, m_strPassword.Trim, Nothing)
             End If
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         Finally
             m_blnEventEnabled = True
         End Try
@@ -158,7 +158,7 @@ Partial Public Class FrmCrResizer
             thReSize.Start()
 
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
             ' This only runs when an exception occurs before the thread starts, in which case
             ' ReSize_End will never re-enable events.
             m_blnEventEnabled = True
@@ -386,7 +386,7 @@ Partial Public Class FrmCrResizer
             End If
 
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         Finally
             m_blnEventEnabled = True
         End Try
@@ -445,7 +445,7 @@ Partial Public Class FrmCrResizer
                 End With
             End Using
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         Finally
             m_blnEventEnabled = True
         End Try
@@ -490,7 +490,7 @@ Partial Public Class FrmCrResizer
 
             m_fntNew = m_fd.Font
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
         Finally
             m_blnEventEnabled = True
         End Try
@@ -543,6 +543,7 @@ Partial Public Class FrmCrResizer
             btnFont.Text = "No change"
             m_fntNew = Nothing
         Else
+            m_blnEventEnabled = True
             btnFont_Click(Nothing, Nothing)
         End If
 
