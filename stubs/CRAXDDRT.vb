@@ -243,22 +243,13 @@ Namespace CRAXDDRT
         End Function
     End Module
 
-    Public Class Section
-        Private m_el As XElement
-
-        Friend Sub New(ByVal el As XElement)
-            m_el = el
-        End Sub
+    ''' <summary>What sections and report objects share: a name and condition formulas.</summary>
+    Public MustInherit Class FormattedElement
+        Protected m_el As XElement
 
         Public ReadOnly Property Name() As String
             Get
                 Return ReportFile.Text(m_el, "name")
-            End Get
-        End Property
-
-        Public ReadOnly Property ReportObjects() As List(Of Object)
-            Get
-                Return m_el.Elements("Object").Select(Function(o) ReportObject.Create(o)).ToList
             End Get
         End Property
 
@@ -269,8 +260,22 @@ Namespace CRAXDDRT
         End Property
     End Class
 
+    Public Class Section
+        Inherits FormattedElement
+
+        Friend Sub New(ByVal el As XElement)
+            m_el = el
+        End Sub
+
+        Public ReadOnly Property ReportObjects() As List(Of Object)
+            Get
+                Return m_el.Elements("Object").Select(Function(o) ReportObject.Create(o)).ToList
+            End Get
+        End Property
+    End Class
+
     Public Class ReportObject
-        Protected m_el As XElement
+        Inherits FormattedElement
 
         Friend Shared Function Create(ByVal el As XElement) As Object
             Dim obj As ReportObject
@@ -297,17 +302,6 @@ Namespace CRAXDDRT
             End Get
         End Property
 
-        Public ReadOnly Property Name() As String
-            Get
-                Return ReportFile.Text(m_el, "name")
-            End Get
-        End Property
-
-        Public ReadOnly Property ConditionFormula(ByVal formulaType As Integer) As String
-            Get
-                Return ConditionFormulas.Read(m_el, formulaType)
-            End Get
-        End Property
     End Class
 
     Public Class SubreportObject
