@@ -14,11 +14,12 @@ Friend Module Harness
     ''' </summary>
     Friend Function Answering(ByVal answer As DialogResult, ByVal action As Action, Optional ByVal typed As String = Nothing) As List(Of String)
         Dim seen As New List(Of String)
+        Dim answered As New List(Of Form)
         Dim tmr As New Timer With {.Interval = 50}
         AddHandler tmr.Tick, Sub()
                                  For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
-                                     If Not frm.Modal OrElse frm.Tag Is "answered" Then Continue For
-                                     frm.Tag = "answered"
+                                     If Not frm.Modal OrElse answered.Contains(frm) Then Continue For
+                                     answered.Add(frm)
                                      Dim msg As FieldInfo = frm.GetType.GetField("msgbox_text", AnyMember)
                                      seen.Add(frm.Text & ": " & If(msg Is Nothing, "", CStr(msg.GetValue(frm))))
                                      Dim txt As TextBox = frm.Controls.OfType(Of TextBox).FirstOrDefault

@@ -133,8 +133,7 @@ Partial Public Class FrmCrResizer
         If Not (m_ofd Is Nothing) Then m_ofd.Dispose()
         ' m_FrmCrConnect is closed under the m_FrmCrViewer check, so the two must exist together.
         If Not (m_FrmCrViewer Is Nothing) Then
-            m_FrmCrConnect.Close()
-            m_FrmCrConnect.Dispose()
+            If Not (m_FrmCrConnect Is Nothing) Then m_FrmCrConnect.Close() : m_FrmCrConnect.Dispose()
             m_FrmCrViewer.Close()
             m_FrmCrViewer.Dispose()
         End If

@@ -41,7 +41,7 @@ Partial Public Class FrmCrResizer
                 Dim strNewPath As String = String.Empty
                 ' Only a row whose status column reads "Completion" has an output file to compare
                 ' against.
-                If Grd.FocusedItem.SubItems(6).Text = "Completion" Then
+                If Grd.SelectedItems(0).SubItems(6).Text = "Completion" Then
                     strNewPath = GetFileNewPath(strOldPath)
                 End If
                 m_FrmCrViewer.Preview(strOldPath, strNewPath, m_strSvrName.Trim, m_strDbName.Trim, m_strUsrName.Trim, m_strPassword.Trim, Nothing)
