@@ -87,7 +87,7 @@ Public Class AnalyzerTests
     End Sub
 
     <Fact>
-    Public Sub Sort_NumbersAsNumbersTextAndDatesAsText()
+    Public Sub Sort_NumbersAndDatesByValueTextAsText_BlankDateFirst()
         Dim files() As String = Samples("Sales.rpt", "Invoice.rpt")
         Add(files)
         Grid(m_frm).Items(0).SubItems(2).Text = "10"
@@ -95,12 +95,17 @@ Public Class AnalyzerTests
         CallPrivate(m_frm, "Grd_ColumnClick", Grid(m_frm), New ColumnClickEventArgs(2))
         Assert.Equal(files(1), Cell(0, 1))
         Assert.Equal("1", Cell(0, 0))
-        Grid(m_frm).Items(0).SubItems(29).Text = "2026/12/15 10:00:00"
-        Grid(m_frm).Items(1).SubItems(29).Text = "2026/01/02 09:00:00"
+        ' Dates as the grid shows them, in the current culture: in text order the first would
+        ' come first in a month-first or day-first culture.
+        Grid(m_frm).Items(0).SubItems(29).Text = New DateTime(2026, 1, 10).ToString
+        Grid(m_frm).Items(1).SubItems(29).Text = New DateTime(2024, 11, 20, 9, 0, 0).ToString
         CallPrivate(m_frm, "Grd_ColumnClick", Grid(m_frm), New ColumnClickEventArgs(29))
         Assert.Equal(files(0), Cell(0, 1))
         CallPrivate(m_frm, "Grd_ColumnClick", Grid(m_frm), New ColumnClickEventArgs(1))
         Assert.Equal(files(1), Cell(0, 1))
+        Grid(m_frm).Items(0).SubItems(30).Text = New DateTime(2020, 1, 1).ToString
+        CallPrivate(m_frm, "Grd_ColumnClick", Grid(m_frm), New ColumnClickEventArgs(30))
+        Assert.Equal(files(0), Cell(0, 1))
     End Sub
 
     <Fact>
@@ -120,7 +125,7 @@ Public Class AnalyzerTests
         Assert.Equal({"3", "8", "6", "1", "2", "3", "1", "1", "1", "19", "3", "1", "2", "1", "1", "3", "1", "4", "1", "1", "1", "1", "1", "1", "1"}, counts)
         Assert.Equal({"7", "95"}, {Cell(0, 27), Cell(0, 28)})
         Assert.Equal(File.GetCreationTime(files(0)).ToString, Cell(0, 29))
-        Assert.EndsWith("(DEFAULT)/Vartical(Default)", Cell(0, 31))
+        Assert.Equal("A4(DEFAULT)/Vartical(Default)", Cell(0, 31))
         Assert.Equal({"1.00", "1.00", "1.50", "1.50"}, {Cell(0, 32), Cell(0, 33), Cell(0, 34), Cell(0, 35)})
         Assert.Equal({"10", "10", "", "11"}, {Cell(0, 36), Cell(0, 37), Cell(0, 38), Cell(0, 41)})
         Assert.Equal("Completion", Cell(0, 48))
@@ -130,14 +135,19 @@ Public Class AnalyzerTests
     End Sub
 
     <Fact>
-    Public Sub Analyze_ExplicitPaperAndNoFiles()
+    Public Sub Analyze_CancelExplicitPaperAndNoFiles_LeaveOtherHandlersWorking()
+        Dim about As Func(Of List(Of String)) = Function() Answering(DialogResult.OK, Sub() Click(m_frm, "btnVersion_Click", "btnVersion"))
         Add(Samples("Invoice.rpt"))
+        Dim seen As List(Of String) = Answering(DialogResult.Cancel, Sub() Click(m_frm, "btnAnalyze_Click", "btnAnalyze"))
+        Assert.Equal({"Confirmation: Are you sure you want to run the analysis?"}, seen)
+        Assert.Single(about())
         WaitFor(DialogResult.OK, Sub() Click(m_frm, "btnAnalyze_Click", "btnAnalyze"), Function() CBool(GetField(m_frm, "m_blnEventEnabled")))
         Assert.Equal("A4/Horizonral", Cell(0, 31))
         Assert.Equal("1.00", Cell(0, 35))
         Click(m_frm, "btnFileAddDel_Click", "btnFileDel")
-        Dim seen As List(Of String) = Answering(DialogResult.OK, Sub() Click(m_frm, "btnAnalyze_Click", "btnAnalyze"))
+        seen = Answering(DialogResult.OK, Sub() Click(m_frm, "btnAnalyze_Click", "btnAnalyze"))
         Assert.Equal({"Selection Error: Please select the analysis files."}, seen)
+        Assert.Single(about())
     End Sub
 
     ''' <summary>Runs the formula counter over one text and returns the formula columns 36 to 44.</summary>

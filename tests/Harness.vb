@@ -40,6 +40,11 @@ Friend Module Harness
 
     ''' <summary>Creates and shows a main form as the program starts it, answering its start dialogs.</summary>
     Friend Function Started(Of T As {Form, New})(Optional ByVal answer As DialogResult = DialogResult.No) As T
+        ' Mono gives every PrinterSettings after the first in a process a fixed A4 of kind Custom
+        ' as its default paper. Forgetting the printers it has read lets each form read the
+        ' default printer as a newly started program does.
+        Dim unix As Type = GetType(Printing.PrintDocument).Assembly.GetType("System.Drawing.Printing.PrintingServicesUnix")
+        If unix IsNot Nothing Then CType(unix.GetField("installed_printers", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), Collections.IDictionary).Clear()
         Dim frm As New T
         Answering(answer, Sub()
                               frm.Show()

@@ -122,7 +122,7 @@ Public Class ResizerTests
         Assert.Empty(Add(files(0)))
         Assert.Empty(Answering(DialogResult.OK, Sub() CallPrivate(m_frm, "Grd_DragDrop", Grid(m_frm), Dropped(files(1)))))
         Assert.Equal({"1", files(0)}, {Cell(0, 0), Cell(0, 1)})
-        Assert.EndsWith("(Default)", Cell(0, 2))
+        Assert.Equal("A4(DEFAULT)/Portrait(Default)", Cell(0, 2))
         Assert.Equal("1", Cell(0, 3))
         Assert.Equal({"2", files(1), "A4/Landscape", "0"}, {Cell(1, 0), Cell(1, 1), Cell(1, 2), Cell(1, 3)})
 

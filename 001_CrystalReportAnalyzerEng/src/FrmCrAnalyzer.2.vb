@@ -271,8 +271,8 @@ Partial Public Class FrmCrAnalyzer
                         ' selected the whole move is abandoned and the block is never broken
                         ' apart.
                         If index = 0 Then Exit For  '一番上なら移動しない
-                        '移動：コピー追加してからコピー元を削除
-                        Dim li As ListViewItem = CType(Me.Grd.Items(index).Clone, ListViewItem)
+                        '移動：削除してから同じ項目を挿入
+                        Dim li As ListViewItem = Me.Grd.Items(index)
                         Me.Grd.Items.RemoveAt(index)
                         Me.Grd.Items.Insert(index + intDiff, li)
                         blnMoved = True
@@ -287,8 +287,8 @@ Partial Public Class FrmCrAnalyzer
                         ' Items.Count does not change inside the loop, because each RemoveAt is
                         ' followed by an Insert. So if the last row is selected, nothing moves.
                         If index = Me.Grd.Items.Count - 1 Then Exit For  '一番下なら移動しない
-                        '移動：コピー追加してからコピー元を削除
-                        Dim li As ListViewItem = CType(Me.Grd.Items(index).Clone, ListViewItem)
+                        '移動：削除してから同じ項目を挿入
+                        Dim li As ListViewItem = Me.Grd.Items(index)
                         Me.Grd.Items.RemoveAt(index)
                         Me.Grd.Items.Insert(index + intDiff, li)
                         blnMoved = True
@@ -402,7 +402,6 @@ Partial Public Class FrmCrAnalyzer
                                                Handles btnAnalyze.Click, tsmAnalyze.Click
         If Me.m_blnEventEnabled = False Then Exit Sub
         Try
-            Me.m_blnEventEnabled = False
             '---------------------------------------------------------------------------
             '必須チェック：対象ファイルなし
             '---------------------------------------------------------------------------
@@ -423,6 +422,7 @@ Partial Public Class FrmCrAnalyzer
             '---------------------------------------------------------------------------
             '進捗表示開始
             '---------------------------------------------------------------------------
+            Me.m_blnEventEnabled = False
             Me.pnlWait.Visible = True
             ' The callback runs on a thread-pool thread at once and then every 100 ms, with the
             ' form as its state. It keeps running until Analyze_End disposes the timer.

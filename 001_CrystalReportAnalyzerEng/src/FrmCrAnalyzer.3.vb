@@ -24,8 +24,16 @@ Partial Public Class FrmCrAnalyzer
         For Ii As Integer = 0 To Me.Grd.Items.Count - 1
             ' Text columns sort by their raw text. Every other column is treated as a number.
             Select Case CType(e.Column, m_ColIdx)
-                Case m_ColIdx.Nm, m_ColIdx.DtCre, m_ColIdx.DtUpd, m_ColIdx.Ppi, m_ColIdx.St, m_ColIdx.Ed, m_ColIdx.Sts, m_ColIdx.Cmt
+                Case m_ColIdx.Nm, m_ColIdx.Ppi, m_ColIdx.St, m_ColIdx.Ed, m_ColIdx.Sts, m_ColIdx.Cmt
                     strCopy = Me.Grd.Items(Ii).SubItems(e.Column).Text
+                Case m_ColIdx.DtCre, m_ColIdx.DtUpd
+                    ' Dates sort by their value, written year first. A blank sorts first, as a
+                    ' blank number does.
+                    If Me.Grd.Items(Ii).SubItems(e.Column).Text.Trim = String.Empty Then
+                        strCopy = Space(14)
+                    Else
+                        strCopy = CDate(Me.Grd.Items(Ii).SubItems(e.Column).Text).ToString("yyyyMMddHHmmss")
+                    End If
                 Case Else
                     ' Zero counts are left blank, so a blank sorts as ten spaces, ahead of any
                     ' padded number.
@@ -368,7 +376,7 @@ Partial Public Class FrmCrAnalyzer
                 'Get the page margin property
                 Dim strPageSize As String = String.Empty
                 If Doc.PrintOptions.PaperSize = PaperSize.DefaultPaperSize Then
-                    strPageSize = Me.m_defPrt.PrinterSettings.DefaultPageSettings.PaperSize.ToString & "(Default)"
+                    strPageSize = Me.m_defPrt.PrinterSettings.DefaultPageSettings.PaperSize.Kind.ToString & "(Default)"
                 Else
                     strPageSize = Doc.PrintOptions.PaperSize.ToString
                 End If

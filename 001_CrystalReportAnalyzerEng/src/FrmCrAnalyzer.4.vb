@@ -363,7 +363,7 @@ Partial Public Class FrmCrAnalyzer
                         intRidx = Grd.Items.Count - 1
                         ' Row numbers are 1-based.
                         Grd.Items(intRidx).SubItems(m_ColIdx.Row).Text = Grd.Items.Count
-                        Grd.TopItem = Grd.Items(intRidx)
+                        Grd.Items(intRidx).EnsureVisible()
                     End If
                     Grd.SelectedIndices.Add(intRidx)
                     blnFound = True

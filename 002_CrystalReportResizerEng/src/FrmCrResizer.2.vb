@@ -236,7 +236,7 @@ Partial Public Class FrmCrResizer
                         ' put. This is what lets the reselection below add intMove to every saved
                         ' index.
                         If intCnt = 0 Then Exit For
-                        rowMove = Grd.Items.Item(intCnt).Clone
+                        rowMove = Grd.Items.Item(intCnt)
                         Grd.Items.RemoveAt(intCnt)
                         Grd.Items.Insert(intCnt + intMove, rowMove)
                         blnMoved = True
@@ -249,7 +249,7 @@ Partial Public Class FrmCrResizer
                         ' The mirror rule for moving down: the loop meets the highest selected
                         ' index first, so if the last row is selected no row moves.
                         If intCnt = Grd.Items.Count - 1 Then Exit For
-                        rowMove = Grd.Items.Item(intCnt).Clone
+                        rowMove = Grd.Items.Item(intCnt)
                         Grd.Items.RemoveAt(intCnt)
                         Grd.Items.Insert(intCnt + intMove, rowMove)
                         blnMoved = True

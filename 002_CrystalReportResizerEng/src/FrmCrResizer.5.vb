@@ -526,12 +526,12 @@ Partial Public Class FrmCrResizer
                         RefreshSts("It is in the process of obtaining its current paper information""" & strFne & """")
 
                         strPaperSize = String.Empty                     'Paper size
-                        ' A default paper size is taken from m_defPrt and marked (Default). The
+                        ' A default paper size is m_defPrt's paper kind, marked (Default). The
                         ' text is then cut to its last dot-separated part, upper-cased and
                         ' stripped of PAPER, so the name PaperA4 becomes A4. Column 2 then shows
                         ' it joined with the orientation, as in A4/Landscape.
                         If repDoc.PrintOptions.PaperSize = CrystalDecisions.Shared.PaperSize.DefaultPaperSize Then
-                            strPaperSize = Me.m_defPrt.PrinterSettings.DefaultPageSettings.PaperSize.ToString & "(Default)"
+                            strPaperSize = Me.m_defPrt.PrinterSettings.DefaultPageSettings.PaperSize.Kind.ToString & "(Default)"
                         Else
                             strPaperSize = repDoc.PrintOptions.PaperSize.ToString
                         End If
