@@ -7,7 +7,11 @@ if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null || ! command
   apt-get update
   DEBIAN_FRONTEND=noninteractive apt-get install -y mono-complete xvfb cups printer-driver-cups-pdf
 fi
-pgrep -x cupsd >/dev/null || cupsd
-for i in $(seq 30); do lpstat -r >/dev/null 2>&1 && break; sleep 1; done
-lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd
+# The print system may still be starting, or restarting after the install: try again until it answers.
+for i in $(seq 30); do
+  pgrep -x cupsd >/dev/null || cupsd
+  { lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd; } \
+    && lpoptions -d PDF >/dev/null && break
+  sleep 1
+done
 lpoptions -d PDF >/dev/null
