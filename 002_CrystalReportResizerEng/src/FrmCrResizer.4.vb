@@ -73,6 +73,15 @@ Partial Public Class FrmCrResizer
         Return Grd.Items(intRow).SubItems(intCol).Text
     End Function
 
+    Private Function MeasureWidth(ByVal fnt As Font) As Single
+        ' Measured on the UI thread: on Mono, drawing on the window from the worker thread
+        ' corrupts memory and ends the program.
+        If InvokeRequired Then Return CSng(Invoke(New Func(Of Font, Single)(AddressOf MeasureWidth), fnt))
+        Using g As Graphics = CreateGraphics()
+            Return g.MeasureString(m_strBaseString, fnt).Width
+        End Using
+    End Function
+
     ''' <summary>
     ''' The overwrite question asked from the worker thread: Yes/No on the UI thread.
     ''' </summary>

@@ -420,7 +420,7 @@ Partial Public Class FrmCrResizer
             RefreshSts("Font size calculation in...")
             fntNew = DirectCast(objFnt.Clone, System.Drawing.Font)
             Dim sngSize As Single
-            Dim sngWidthVal As Single = CreateGraphics.MeasureString(m_strBaseString, fntNew).Width
+            Dim sngWidthVal As Single = MeasureWidth(fntNew)
             Dim sngFntWidth As Single = CSng(sngWidthVal * dblZoomW)
 
             '' Once decrease the size
@@ -435,13 +435,13 @@ Partial Public Class FrmCrResizer
                         sngSize = 0.1
                     End If
                     fntNew = New Font(fntNew.Name, sngSize, fntNew.Style, fntNew.Unit, fntNew.GdiCharSet)
-                    sngWidthVal = CreateGraphics.MeasureString(m_strBaseString, fntNew).Width
+                    sngWidthVal = MeasureWidth(fntNew)
                 Loop
             Else
                 Do While sngWidthVal <= sngFntWidth
                     sngSize = CSng(sngSize + 0.1)
                     fntNew = New Font(fntNew.Name, sngSize, fntNew.Style, fntNew.Unit, fntNew.GdiCharSet)
-                    sngWidthVal = CreateGraphics.MeasureString(m_strBaseString, fntNew).Width
+                    sngWidthVal = MeasureWidth(fntNew)
                 Loop
                 ' Growing stops at the first size wider than the target, so one step is taken
                 ' back. For example, with a base width of 100 at a ratio of 1.2, the result is the
