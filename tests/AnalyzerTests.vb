@@ -185,6 +185,9 @@ Public Class AnalyzerTests
         Assert.False(viewer.IsDisposed)
         CallPrivate(viewer, "Crv_DragDrop", viewer.crv, Dropped(files(1)))
         Assert.Equal(files(1), CType(viewer.crv.Controls(0).Controls(0), TabControl).TabPages(0).Text)
+        ' A file that is not a readable report is reported, not passed over.
+        File.WriteAllText(files(0), "not a report")
+        Assert.Single(Answering(DialogResult.OK, Sub() CallPrivate(viewer, "Crv_DragDrop", viewer.crv, Dropped(files(0)))))
     End Sub
 
     <Fact>
@@ -215,10 +218,20 @@ Public Class AnalyzerTests
         Assert.False(File.Exists(IniPath))
         ' What follows a right key, begun behind the check.
         SetField(m_frm, "m_strSvrName", "server1")
+        SetField(m_frm, "m_strPassword", "pass1")
         Assert.True(CBool(CallPrivate(m_frm, "IniFileWrite")))
+        Assert.DoesNotContain("pass1", File.ReadAllText(IniPath))
         Dim again As FrmCrAnalyzer = Started(Of FrmCrAnalyzer)()
         Assert.False(Ctl(Of Button)(again, "btnCredit").Visible)
-        Assert.Equal("server1", GetField(again, "m_strSvrName"))
+        Assert.Equal({"server1", "pass1"}, {GetField(again, "m_strSvrName"), GetField(again, "m_strPassword")})
+        again.Dispose()
+        ' A password that an earlier version saved as plain text is still read.
+        Dim lines() As String = File.ReadAllLines(IniPath)
+        lines(4) = "old1"
+        File.WriteAllLines(IniPath, lines)
+        again = Started(Of FrmCrAnalyzer)()
+        Assert.False(Ctl(Of Button)(again, "btnCredit").Visible)
+        Assert.Equal("old1", GetField(again, "m_strPassword"))
         again.Dispose()
     End Sub
 

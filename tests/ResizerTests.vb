@@ -276,8 +276,17 @@ Public Class ResizerTests
         Add(file)
         Register()
         Assert.Equal({"Font: "}, Answering(DialogResult.Cancel, Sub() C(Of CheckBox)("chkFont").Checked = True))
+        ' With no font chosen the resize stops before it starts, and the form is usable again.
+        Assert.Equal(2, Resize(DialogResult.OK).Count)
+        Assert.True(C(Of Control)("pnlBtn").Enabled AndAlso C(Of Control)("grpFnt").Enabled AndAlso Not C(Of Control)("pnlWait").Visible)
+        Assert.Null(GetField(m_frm, "m_timer"))
+        Answering(DialogResult.OK, Sub() Click(m_frm, "btnFont_Click", "btnFont"))
         C(Of Button)("btnFont").Text = "DejaVu Sans,12pt,Bold"
         Resize(DialogResult.OK)
+        ' The dialog's own font is still usable after the resize.
+        Using g As Graphics = m_frm.CreateGraphics
+            g.MeasureString("A", CType(GetField(m_frm, "m_fd"), FontDialog).Font)
+        End Using
         Using doc As ReportDocument = Load(NewPath(file))
             For Each o As ReportObject In {Obj(doc, "Title"), Obj(doc, "CustomerName")}
                 Assert.Equal({"DejaVu Sans", "12", "Bold"}, {o.Font.Name, o.Font.Size.ToString, o.Font.Style.ToString})
@@ -298,6 +307,11 @@ Public Class ResizerTests
         Assert.False(IO.File.Exists(NewPath(file)))
         lst.SetItemChecked(2, True)
         Resize(DialogResult.OK)
+        ' A report that can no longer be read is reported, and the check is taken off.
+        C(Of CheckBox)("chkSection").Checked = False
+        IO.File.WriteAllText(file, "not a report")
+        Assert.Single(Answering(DialogResult.OK, Sub() C(Of CheckBox)("chkSection").Checked = True))
+        Assert.False(C(Of CheckBox)("chkSection").Checked)
         Using doc As ReportDocument = Load(NewPath(file))
             Assert.Equal({70, 5600, 2100, 350}, Box(Obj(doc, "Amount")))
             Assert.Equal({200, 400, 5000, 500}, Box(Obj(doc, "Title")))
@@ -403,10 +417,13 @@ Public Class ResizerTests
         Assert.False(File.Exists(IniPath))
 
         C(Of TextBox)("txtPrefixLeft").Text = "Saved_"
+        SetField(m_frm, "m_strPassword", "pass1")
         Assert.True(CBool(CallPrivate(m_frm, "IniFileWrite")))
+        Assert.DoesNotContain("pass1", File.ReadAllText(IniPath))
         Using frm As FrmCrResizer = Started(Of FrmCrResizer)()
             Assert.False(Ctl(Of Button)(frm, "btnCredit").Visible)
             Assert.Equal("Saved_", Ctl(Of TextBox)(frm, "txtPrefixLeft").Text)
+            Assert.Equal("pass1", GetField(frm, "m_strPassword"))
         End Using
         File.Delete(IniPath)
     End Sub

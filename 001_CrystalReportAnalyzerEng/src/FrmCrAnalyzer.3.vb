@@ -115,7 +115,8 @@ Partial Public Class FrmCrAnalyzer
                 sw.WriteLine(Me.m_strSvrName)
                 sw.WriteLine(Me.m_strDbName)
                 sw.WriteLine(Me.m_strUsrName)
-                sw.WriteLine(Me.m_strPassword)
+                ' The password is encrypted for the current user, so the file does not show it.
+                sw.WriteLine(Convert.ToBase64String(System.Security.Cryptography.ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(Me.m_strPassword), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser)))
                 Select Case Me.WindowState
                     Case FormWindowState.Maximized
                         ' A width of "0" marks the maximized state. The height line is still
@@ -172,7 +173,13 @@ Partial Public Class FrmCrAnalyzer
             Me.m_strSvrName = lineofINI(1)
             Me.m_strDbName = lineofINI(2)
             Me.m_strUsrName = lineofINI(3)
-            Me.m_strPassword = lineofINI(4)
+            Try
+                Me.m_strPassword = System.Text.Encoding.UTF8.GetString(System.Security.Cryptography.ProtectedData.Unprotect(Convert.FromBase64String(lineofINI(4)), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser))
+            Catch ex As Exception
+                ' A password that an earlier version saved as plain text is taken as it is, and is
+                ' encrypted at the next save.
+                Me.m_strPassword = lineofINI(4)
+            End Try
             ' A width of "0" means maximized, and the height line is ignored.
             If lineofINI(5) = "0" Then
                 Me.WindowState = FormWindowState.Maximized

@@ -262,7 +262,7 @@ Partial Public Class FrmCrAnalyzer
             For intPs As Integer = 0 To strPcs.Length - 1
                 ' Puts back the quote that Split removed, so the length of strCmdChk matches the
                 ' same prefix of strLine. strLine.Remove depends on this.
-                If Not strCmdChk = String.Empty Then
+                If intPs > 0 Then
                     strCmdChk += """"
                 End If
 

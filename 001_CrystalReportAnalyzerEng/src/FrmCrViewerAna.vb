@@ -68,7 +68,7 @@ Public Class FrmCrViewerAna
                 crv.ReportSource = rptDoc
                 crv.Zoom(2)
                 ' Relies on the viewer's first nested control being a TabControl; otherwise the
-                ' cast throws and the Catch below only beeps.
+                ' cast throws and the Catch below shows its message.
                 CType(crv.Controls(0).Controls(0), TabControl).TabPages(0).Text = strFileName
 
             End If
@@ -95,6 +95,7 @@ Public Class FrmCrViewerAna
 
         Catch ex As Exception
             Beep()
+            MessageBox.Show(ex.Message, "Confirmation")
         End Try
 
     End Sub
@@ -114,7 +115,13 @@ Public Class FrmCrViewerAna
 
                 rptDoc = New CrystalDecisions.CrystalReports.Engine.ReportDocument
 
-                rptDoc.Load(strFileName)
+                Try
+                    rptDoc.Load(strFileName)
+                Catch
+                    ' A file that is not a readable report is released before the error goes on.
+                    rptDoc.Dispose()
+                    Throw
+                End Try
 
             End If
 

@@ -91,7 +91,8 @@ Partial Public Class FrmCrResizer
             ' Button2 makes Cancel the default choice.
             If System.Windows.Forms.MessageBox.Show("Can I start the process?", "Confirmation", Windows.Forms.MessageBoxButtons.OKCancel, Windows.Forms.MessageBoxIcon.Question, Windows.Forms.MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
-            ' The controls stay locked and the timer runs until ReSize_End undoes these steps.
+            ' The controls stay locked and the timer runs until ReSize_End, or the Catch below,
+            ' undoes these steps.
             m_blnEventEnabled = False
             pnlWait.Visible = True
             ' The timer fires immediately and then every 100 ms. ReSize_End disposes it.
@@ -160,7 +161,17 @@ Partial Public Class FrmCrResizer
         Catch ex As Exception
             MsgBox(ex.Message)
             ' This only runs when an exception occurs before the thread starts, in which case
-            ' ReSize_End will never re-enable events.
+            ' ReSize_End will never undo the locking above or re-enable events, so it is done here.
+            If m_timer IsNot Nothing Then m_timer.Dispose()
+            m_timer = Nothing
+            pnlWait.Visible = False
+            pnlBtn.Enabled = True
+            grpCtl.Enabled = True
+            grpFnt.Enabled = True
+            grpSec.Enabled = True
+            grpOut.Enabled = True
+            cmsBtn.Enabled = True
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             m_blnEventEnabled = True
         End Try
     End Sub
@@ -318,6 +329,8 @@ Partial Public Class FrmCrResizer
                                 Exit For
                             Catch ex As Exception
                                 m_strErrMsgRow = ex.Message
+                                ' A short pause gives a passing lock time to clear before the retry.
+                                System.Threading.Thread.Sleep(500)
                             End Try
                         Next
                     End If
@@ -488,7 +501,8 @@ Partial Public Class FrmCrResizer
             ' gives "Arial,10pt,Bold,Italic".
             btnFont.Text = m_fd.Font.Name & "," & m_fd.Font.Size.ToString & "pt" & IIf(m_fd.Font.Bold, ",Bold", "").ToString & IIf(m_fd.Font.Italic, ",Italic", "").ToString & IIf(m_fd.Font.Underline, ",Underline", "").ToString
 
-            m_fntNew = m_fd.Font
+            ' A copy, because btnReSize_Click disposes m_fntNew and the dialog still shows its own font.
+            m_fntNew = DirectCast(m_fd.Font.Clone, System.Drawing.Font)
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally
@@ -506,30 +520,37 @@ Partial Public Class FrmCrResizer
 
     Private Sub chkSection_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSection.CheckedChanged
         lstSection.Enabled = chkSection.Checked
-        If chkSection.Checked Then
-            RefreshSts("It is in the process of obtaining its section information...")
-            ' Section names are read from the first grid row only.
-            Dim strFilePath As String = Grd.Items(0).SubItems(1).Text
-            lstSection.Items.Clear()
-            If System.IO.File.Exists(strFilePath) = False Then
-                'このタイミングで対象が消されていたら
-                MsgBox("File not found." & vbCrLf & """" & strFilePath & """", MsgBoxStyle.OkOnly, "Confirmation")
-                lstSection.Items.Add("Unable to get.")
-                ' Unchecking raises this handler again, which disables the list.
-                chkSection.Checked = False
-            Else
-                Cursor.Current = Windows.Forms.Cursors.WaitCursor
-                Using rptdoc As New CrystalDecisions.CrystalReports.Engine.ReportDocument
-                    rptdoc.Load(strFilePath)
-                    For intSection As Integer = 0 To rptdoc.ReportDefinition.Sections.Count - 1
-                        lstSection.Items.Add(rptdoc.ReportDefinition.Sections(intSection).Name)
-                    Next
-                    rptdoc.Close()
-                    rptdoc.Dispose()
-                End Using
-                Cursor.Current = Windows.Forms.Cursors.Default
+        Try
+            If chkSection.Checked Then
+                RefreshSts("It is in the process of obtaining its section information...")
+                ' Section names are read from the first grid row only.
+                Dim strFilePath As String = Grd.Items(0).SubItems(1).Text
+                lstSection.Items.Clear()
+                If System.IO.File.Exists(strFilePath) = False Then
+                    'このタイミングで対象が消されていたら
+                    MsgBox("File not found." & vbCrLf & """" & strFilePath & """", MsgBoxStyle.OkOnly, "Confirmation")
+                    lstSection.Items.Add("Unable to get.")
+                    ' Unchecking raises this handler again, which disables the list.
+                    chkSection.Checked = False
+                Else
+                    Cursor.Current = Windows.Forms.Cursors.WaitCursor
+                    Using rptdoc As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+                        rptdoc.Load(strFilePath)
+                        For intSection As Integer = 0 To rptdoc.ReportDefinition.Sections.Count - 1
+                            lstSection.Items.Add(rptdoc.ReportDefinition.Sections(intSection).Name)
+                        Next
+                        rptdoc.Close()
+                        rptdoc.Dispose()
+                    End Using
+                    Cursor.Current = Windows.Forms.Cursors.Default
+                End If
             End If
-        End If
+        Catch ex As Exception
+            ' A report that no longer loads, or an empty list, leaves the check off as a missing
+            ' file does.
+            MsgBox(ex.Message)
+            chkSection.Checked = False
+        End Try
         RefreshSts("")
     End Sub
 

@@ -159,7 +159,8 @@ Partial Public Class FrmCrResizer
                 sw.WriteLine(m_strSvrName)
                 sw.WriteLine(m_strDbName)
                 sw.WriteLine(m_strUsrName)
-                sw.WriteLine(m_strPassword)
+                ' The password is encrypted for the current user, so the file does not show it.
+                sw.WriteLine(Convert.ToBase64String(System.Security.Cryptography.ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(m_strPassword), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser)))
                 'ウィンドウ状態を保持
                 Select Case WindowState
                     '保存時に最大化してたら
@@ -249,7 +250,13 @@ Partial Public Class FrmCrResizer
                 m_strSvrName = IniFileContent(25)
                 m_strDbName = IniFileContent(26)
                 m_strUsrName = IniFileContent(27)
-                m_strPassword = IniFileContent(28)
+                Try
+                    m_strPassword = System.Text.Encoding.UTF8.GetString(System.Security.Cryptography.ProtectedData.Unprotect(Convert.FromBase64String(IniFileContent(28)), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser))
+                Catch ex As Exception
+                    ' A password that an earlier version saved as plain text is taken as it is,
+                    ' and is encrypted at the next save.
+                    m_strPassword = IniFileContent(28)
+                End Try
                 ' "0" is the maximized marker written by IniFileWrite. In that case the height
                 ' line is read but not used.
                 If IniFileContent(29) = "0" Then

@@ -246,12 +246,10 @@ Partial Public Class FrmCrResizer
 
                                 'Refresh of report object within subreports (recursive processing)
                                 Dim objSubDoc As ReportDocument = Nothing
-                                Dim objSubException As ApplicationException = Nothing
+                                Dim objSubException As Exception = Nothing
                                 ' The subreport is looked up by name up to four times, and a
                                 ' success clears objSubException and leaves the loop. The Catch
-                                ' casts to ApplicationException, so an exception of any other type
-                                ' makes the cast throw. That ends the loop at once and goes to the
-                                ' per-object handler.
+                                ' keeps the exception of any type for the rethrow below.
                                 For intRty As Integer = 0 To 3
                                     Try
                                         objSubDoc = Doc.Subreports.Item(objSubRep.SubreportName)
@@ -259,7 +257,7 @@ Partial Public Class FrmCrResizer
                                         Exit For
                                     Catch ex As System.Exception
                                         '#Bug of Crystal which a sub-report to be tied to the sub-report can not catch is accepted
-                                        objSubException = DirectCast(ex, ApplicationException)
+                                        objSubException = ex
                                     End Try
                                 Next intRty
                                 ' If all four lookups failed, the last exception goes to the
@@ -420,6 +418,8 @@ Partial Public Class FrmCrResizer
             RefreshSts("Font size calculation in...")
             fntNew = DirectCast(objFnt.Clone, System.Drawing.Font)
             Dim sngSize As Single
+            ' Each size tried replaces the font before it, which is then disposed.
+            Dim fntOld As System.Drawing.Font
             Dim sngWidthVal As Single = MeasureWidth(fntNew)
             Dim sngFntWidth As Single = CSng(sngWidthVal * dblZoomW)
 
@@ -434,19 +434,25 @@ Partial Public Class FrmCrResizer
                     If sngSize < 0 Then
                         sngSize = 0.1
                     End If
+                    fntOld = fntNew
                     fntNew = New Font(fntNew.Name, sngSize, fntNew.Style, fntNew.Unit, fntNew.GdiCharSet)
+                    fntOld.Dispose()
                     sngWidthVal = MeasureWidth(fntNew)
                 Loop
             Else
                 Do While sngWidthVal <= sngFntWidth
                     sngSize = CSng(sngSize + 0.1)
+                    fntOld = fntNew
                     fntNew = New Font(fntNew.Name, sngSize, fntNew.Style, fntNew.Unit, fntNew.GdiCharSet)
+                    fntOld.Dispose()
                     sngWidthVal = MeasureWidth(fntNew)
                 Loop
                 ' Growing stops at the first size wider than the target, so one step is taken
                 ' back. For example, with a base width of 100 at a ratio of 1.2, the result is the
                 ' last size that measures 120 or less.
+                fntOld = fntNew
                 fntNew = New Font(fntNew.Name, CSng(sngSize - 0.1), fntNew.Style, fntNew.Unit, fntNew.GdiCharSet)
+                fntOld.Dispose()
             End If
             hshFtSz.Add(objFnt, fntNew)
         End If
@@ -481,13 +487,13 @@ Partial Public Class FrmCrResizer
     ''' <param name="strFiles"></param>
     ''' <remarks></remarks>
     Private Sub GrdAddFiles(ByVal strFiles As String())
-        ' Any exception, such as an .rpt that fails to load, ends the batch without a message.
+        ' Any exception, such as an .rpt that fails to load, ends the batch with its message.
         ' Rows added before it stay, and Finally always restores the cursor.
+        Dim repDoc As ReportDocument = Nothing
         Try
             Dim blnAdd As Boolean
             Dim intSel As Integer
             Dim intCountA, intCountB As Integer             'Counter
-            Dim repDoc As ReportDocument
             Dim strPaperOrientation, strPaperSize As String  'Work
 
             'Review
@@ -613,7 +619,10 @@ Partial Public Class FrmCrResizer
                 Me.lstSection.Items.Clear()
             End If
 
-        Catch
+        Catch ex As Exception
+            ' The report that failed to load or to be read is released.
+            If repDoc IsNot Nothing Then repDoc.Dispose()
+            MsgBox(ex.Message)
         Finally
             Cursor.Current = Cursors.Default
         End Try

@@ -46,6 +46,7 @@ Public Class FrmCrViewerRiz
             Me.Show()
         Catch ex As Exception
             Beep()
+            MessageBox.Show(ex.Message, "Confirmation")
         End Try
     End Sub
 
@@ -84,7 +85,13 @@ Public Class FrmCrViewerRiz
                 MessageBox.Show("The file does not exist." & vbNewLine & strFileName, "Confirmation")
             Else
                 rptDoc = New ReportDocument
-                rptDoc.Load(strFileName)
+                Try
+                    rptDoc.Load(strFileName)
+                Catch
+                    ' A file that is not a readable report is released before the error goes on.
+                    rptDoc.Dispose()
+                    Throw
+                End Try
             End If
         End If
         Return rptDoc
@@ -105,6 +112,7 @@ Public Class FrmCrViewerRiz
             ShowReport(CType(sender, CrystalReportViewer), GetRptDoc(strFileName(0)), strFileName(0))
         Catch ex As Exception
             Beep()
+            MessageBox.Show(ex.Message, "Confirmation")
         End Try
     End Sub
 End Class
