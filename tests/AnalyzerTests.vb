@@ -155,7 +155,7 @@ Public Class AnalyzerTests
         Dim counts() As Decimal = CType(GetField(m_frm, "m_dcmColCnt"), Decimal())
         Array.Clear(counts, 0, counts.Length)
         Dim rpt As CRAXDDRT.Report = New CRAXDDRT.Application().OpenReport(Samples(sample)(0), 1)
-        CallPrivate(m_frm, "Analyze_Fomura_Sub", rpt, formula, sql)
+        CallPrivate(m_frm, "Analyze_Formula_Sub", rpt, formula, sql)
         Return counts.Skip(36).Take(9).ToArray
     End Function
 

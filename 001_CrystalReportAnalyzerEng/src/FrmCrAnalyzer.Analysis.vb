@@ -326,9 +326,9 @@ Partial Public Class FrmCrAnalyzer
         ' These are added, not assigned, because the recursion for subreports accumulates into
         ' them.
         Me.m_dcmColCnt(2) += Doc.Database.Tables.Count
-        For Each Ix As Table In Doc.Database.Tables
-            RefreshSts("Table:" & Ix.Name)
-            Me.m_dcmColCnt(3) += Ix.Fields.Count
+        For Each tblCr As Table In Doc.Database.Tables
+            RefreshSts("Table:" & tblCr.Name)
+            Me.m_dcmColCnt(3) += tblCr.Fields.Count
         Next
         Me.m_dcmColCnt(5) += Doc.DataDefinition.Groups.Count
         Me.m_dcmColCnt(6) += Doc.DataDefinition.SortFields.Count
@@ -391,19 +391,19 @@ Partial Public Class FrmCrAnalyzer
                 ' example, "PaperA4" becomes "A4".
                 strPageSize = strPageSize.Split("."c).Last().ToUpper.Replace("PAPER", "")
 
-                Dim strYoko As String = String.Empty
+                Dim strPaperOrientation As String = String.Empty
                 If Doc.PrintOptions.PaperOrientation = PaperOrientation.DefaultPaperOrientation Then
                     If Me.m_defPrt.PrinterSettings.DefaultPageSettings.Landscape Then
-                        strYoko = "Horizonral(Default)"
+                        strPaperOrientation = "Horizonral(Default)"
                     Else
-                        strYoko = "Vartical(Default)"
+                        strPaperOrientation = "Vartical(Default)"
                     End If
                 ElseIf Doc.PrintOptions.PaperOrientation = PaperOrientation.Landscape Then
-                    strYoko = "Horizonral"
+                    strPaperOrientation = "Horizonral"
                 Else
-                    strYoko = "Vartical"
+                    strPaperOrientation = "Vartical"
                 End If
-                GrdSetText(intRow, 31, strPageSize & "/" & strYoko)
+                GrdSetText(intRow, 31, strPageSize & "/" & strPaperOrientation)
                 ' Margins are in twips. Dividing by 567 (about 1440 per inch / 2.54) gives
                 ' centimetres, so 1134 shows as 2.00.
                 Call Me.GrdSetText(intRow, 32, (Doc.PrintOptions.PageMargins.topMargin / 567).ToString("#,##0.00"))

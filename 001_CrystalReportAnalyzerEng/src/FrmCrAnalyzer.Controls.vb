@@ -23,7 +23,7 @@ Partial Class FrmCrAnalyzer
     Private WithEvents FilPrm As System.Windows.Forms.ColumnHeader
     Private WithEvents FilSum As System.Windows.Forms.ColumnHeader
     Private WithEvents FilSql As System.Windows.Forms.ColumnHeader
-    Private WithEvents Fomura As System.Windows.Forms.ColumnHeader
+    Private WithEvents Formula As System.Windows.Forms.ColumnHeader
     Private WithEvents All As System.Windows.Forms.ColumnHeader
     Private WithEvents Line As System.Windows.Forms.ColumnHeader
     Private WithEvents LineS As System.Windows.Forms.ColumnHeader

@@ -56,7 +56,7 @@ Partial Class FrmCrAnalyzer
         Me.PmDw = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.PmLt = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.PmRt = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
-        Me.Fomura = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.Formula = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.CrCode = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.VbCode = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.FmrFct = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
@@ -337,7 +337,7 @@ Partial Class FrmCrAnalyzer
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Grd.BackColor = System.Drawing.Color.White
         Me.Grd.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.Grd.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.Row, Me.Nm, Me.Tbl, Me.TblMem, Me.Sec, Me.Grp, Me.Sort, Me.FilFmr, Me.FilPrm, Me.FilSum, Me.FilSql, Me.All, Me.Line, Me.LineS, Me.LineV, Me.LineH, Me.Box, Me.Txt, Me.Fix, Me.Fil, Me.SRpt, Me.BFil, Me.Chart, Me.Cros, Me.Map, Me.Olap, Me.Pic, Me.EdtCnt, Me.TtlTm, Me.DtCre, Me.DtUpd, Me.Ppi, Me.PmUp, Me.PmDw, Me.PmLt, Me.PmRt, Me.Fomura, Me.CrCode, Me.VbCode, Me.FmrFct, Me.FrmIf, Me.FrmRows, Me.FrmChrs, Me.FrmCode, Me.FrmCmt, Me.FrmRto, Me.St, Me.Ed, Me.Sts, Me.Cmt})
+        Me.Grd.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.Row, Me.Nm, Me.Tbl, Me.TblMem, Me.Sec, Me.Grp, Me.Sort, Me.FilFmr, Me.FilPrm, Me.FilSum, Me.FilSql, Me.All, Me.Line, Me.LineS, Me.LineV, Me.LineH, Me.Box, Me.Txt, Me.Fix, Me.Fil, Me.SRpt, Me.BFil, Me.Chart, Me.Cros, Me.Map, Me.Olap, Me.Pic, Me.EdtCnt, Me.TtlTm, Me.DtCre, Me.DtUpd, Me.Ppi, Me.PmUp, Me.PmDw, Me.PmLt, Me.PmRt, Me.Formula, Me.CrCode, Me.VbCode, Me.FmrFct, Me.FrmIf, Me.FrmRows, Me.FrmChrs, Me.FrmCode, Me.FrmCmt, Me.FrmRto, Me.St, Me.Ed, Me.Sts, Me.Cmt})
         Me.Grd.ContextMenuStrip = Me.cmsBtn
         Me.Grd.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Grd.ForeColor = System.Drawing.Color.FromArgb(CType(CType(50, Byte), Integer), CType(CType(83, Byte), Integer), CType(CType(120, Byte), Integer))
@@ -531,10 +531,10 @@ Partial Class FrmCrAnalyzer
         Me.PmRt.Text = "Right Margin"
         Me.PmRt.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
-        'Fomura
+        'Formula
         '
-        Me.Fomura.Text = "All Formulas"
-        Me.Fomura.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.Formula.Text = "All Formulas"
+        Me.Formula.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'CrCode
         '

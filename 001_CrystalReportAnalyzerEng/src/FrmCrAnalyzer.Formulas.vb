@@ -43,7 +43,7 @@ Partial Public Class FrmCrAnalyzer
         PmDw '余白下
         PmLt '余白左
         PmRt '余白右
-        Fomura '式の数
+        Formula '式の数
         CrCode 'クリスタル専用関数の数
         VbCode 'VB関数の数
         FmrFct '式文列関数の数
@@ -74,7 +74,7 @@ Partial Public Class FrmCrAnalyzer
                     Exit Sub
                 End If
                 RefreshSts("SectionFormula:" & objSec.Name)
-                Analyze_Fomura(DocMst, objSec, m_objFomuraSec)
+                Analyze_Formula(DocMst, objSec, m_objFormulaSec)
 
                 For Each ObjRpt As Object In objSec.ReportObjects
                     Try
@@ -115,14 +115,14 @@ Partial Public Class FrmCrAnalyzer
                         If Not strObjType = "" Then
                             ' Column 1 of each table row holds the formula index passed to
                             ' ConditionFormula.
-                            Analyze_Fomura(DocMst, ObjRpt, m_objFomuraCmn, strObjType)
-                            Analyze_Fomura(DocMst, ObjRpt, m_objFomuraBdr, strObjType)
-                            Analyze_Fomura(DocMst, ObjRpt, m_objFomuraNum, strObjType)
-                            Analyze_Fomura(DocMst, ObjRpt, m_objFomuraYmd, strObjType)
-                            Analyze_Fomura(DocMst, ObjRpt, m_objFomuraTme, strObjType)
-                            Analyze_Fomura(DocMst, ObjRpt, m_objFomuraFnt, strObjType)
-                            Analyze_Fomura(DocMst, ObjRpt, m_objFomuraInd, strObjType)
-                            Analyze_Fomura(DocMst, ObjRpt, m_objFomuraLnk, strObjType)
+                            Analyze_Formula(DocMst, ObjRpt, m_objFormulaCmn, strObjType)
+                            Analyze_Formula(DocMst, ObjRpt, m_objFormulaBdr, strObjType)
+                            Analyze_Formula(DocMst, ObjRpt, m_objFormulaNum, strObjType)
+                            Analyze_Formula(DocMst, ObjRpt, m_objFormulaYmd, strObjType)
+                            Analyze_Formula(DocMst, ObjRpt, m_objFormulaTme, strObjType)
+                            Analyze_Formula(DocMst, ObjRpt, m_objFormulaFnt, strObjType)
+                            Analyze_Formula(DocMst, ObjRpt, m_objFormulaInd, strObjType)
+                            Analyze_Formula(DocMst, ObjRpt, m_objFormulaLnk, strObjType)
                         End If
                         If CType(ObjRpt.kind, CRAXDDRT.CRObjectKind) = CRAXDDRT.CRObjectKind.crCrossTabObject Then
                             'Cross Tab Object
@@ -162,24 +162,24 @@ Partial Public Class FrmCrAnalyzer
         Try
             strLocation = "FormulaFields"
             For Each obj As CRAXDDRT.FormulaFieldDefinition In Doc.FormulaFields
-                Analyze_Fomura_Sub(DocMst, obj.Text)
+                Analyze_Formula_Sub(DocMst, obj.Text)
             Next
 
             strLocation = "GroupNameFields"
             For Each obj As CRAXDDRT.GroupNameFieldDefinition In Doc.GroupNameFields
-                Analyze_Fomura_Sub(DocMst, obj.GroupNameConditionFormula)
+                Analyze_Formula_Sub(DocMst, obj.GroupNameConditionFormula)
             Next
             strLocation = "SQLExpressionFields"
 
             For Each obj As CRAXDDRT.SQLExpressionFieldDefinition In Doc.SQLExpressionFields
-                Analyze_Fomura_Sub(DocMst, obj.Text, True)
+                Analyze_Formula_Sub(DocMst, obj.Text, True)
             Next
 
             'レコード選択式
-            Analyze_Fomura_Sub(DocMst, Doc.RecordSelectionFormula)
+            Analyze_Formula_Sub(DocMst, Doc.RecordSelectionFormula)
 
             'グループ選択式
-            Analyze_Fomura_Sub(DocMst, Doc.GroupSelectionFormula)
+            Analyze_Formula_Sub(DocMst, Doc.GroupSelectionFormula)
 
         Catch ex As Exception
             If MsgBox(ex.Message & vbCrLf & "Error location：" & strLocation & vbCrLf & "Do you want to continue this still processing?" & vbCrLf _
@@ -194,23 +194,23 @@ Partial Public Class FrmCrAnalyzer
     ''' Indexes the object does not support make ConditionFormula throw. They are treated as empty
     ''' and skipped.
     ''' </summary>
-    Private Sub Analyze_Fomura(ByVal DocMst As CRAXDDRT.Report, ByVal ObjRpt As Object, ByVal enmArray(,) As Object, Optional ByVal strFiledType As String = "")
+    Private Sub Analyze_Formula(ByVal DocMst As CRAXDDRT.Report, ByVal ObjRpt As Object, ByVal enmArray(,) As Object, Optional ByVal strFieldType As String = "")
         Dim strLocation As String
         strLocation = String.Empty
 
         For inti As Integer = 0 To enmArray.GetUpperBound(0)
             Try
-                Dim strFomura As String
-                strFomura = String.Empty
+                Dim strFormula As String
+                strFormula = String.Empty
                 Try
-                    strFomura = ObjRpt.ConditionFormula(CInt(enmArray(inti, 1)))
+                    strFormula = ObjRpt.ConditionFormula(CInt(enmArray(inti, 1)))
                 Catch ex As Exception
-                    strFomura = String.Empty
+                    strFormula = String.Empty
                 End Try
-                If strFomura Is Nothing OrElse strFomura = String.Empty Then
+                If strFormula Is Nothing OrElse strFormula = String.Empty Then
                     Continue For
                 End If
-                Analyze_Fomura_Sub(DocMst, strFomura)
+                Analyze_Formula_Sub(DocMst, strFormula)
 
             Catch ex As Exception
 
@@ -220,14 +220,14 @@ Partial Public Class FrmCrAnalyzer
     ''' <summary>
     ''' Nothing or an empty string adds nothing.
     ''' </summary>
-    Private Sub Analyze_Fomura_Sub(ByVal DocMst As CRAXDDRT.Report, ByVal strFomura As String, Optional ByVal blnSqlSyntax As Boolean = False)
-        If strFomura Is Nothing OrElse strFomura = String.Empty Then
+    Private Sub Analyze_Formula_Sub(ByVal DocMst As CRAXDDRT.Report, ByVal strFormula As String, Optional ByVal blnSqlSyntax As Boolean = False)
+        If strFormula Is Nothing OrElse strFormula = String.Empty Then
             Exit Sub
         End If
 
         ' Splits on CR only. A following LF is removed by Trim, and lines that are blank after
         ' trimming are not counted.
-        For Each strLine As String In strFomura.Split(ControlChars.Cr)
+        For Each strLine As String In strFormula.Split(ControlChars.Cr)
             strLine = strLine.Replace(ControlChars.Tab, Space(1)).Trim
             If strLine = String.Empty Then
                 Continue For
@@ -241,14 +241,14 @@ Partial Public Class FrmCrAnalyzer
                 ' the same way it finds Basic ones. SQL lines add only to FrmRows.
                 strLine = strLine.Replace("--", "'X")
             ElseIf DocMst.LastGetFormulaSyntax = CRAXDDRT.CRFormulaSyntax.crCrystalSyntax Then
-                ' Crystal "//" comments get the same treatment. Fomura, CrCode and VbCode grow by
+                ' Crystal "//" comments get the same treatment. Formula, CrCode and VbCode grow by
                 ' one per non-blank line, not per formula. The syntax is always read from DocMst,
                 ' including for subreports.
                 strLine = strLine.Replace("//", "'X")
-                m_dcmColCnt(m_ColIdx.Fomura) += 1D
+                m_dcmColCnt(m_ColIdx.Formula) += 1D
                 m_dcmColCnt(m_ColIdx.CrCode) += 1D
             Else
-                m_dcmColCnt(m_ColIdx.Fomura) += 1D
+                m_dcmColCnt(m_ColIdx.Formula) += 1D
                 m_dcmColCnt(m_ColIdx.VbCode) += 1D
             End If
 

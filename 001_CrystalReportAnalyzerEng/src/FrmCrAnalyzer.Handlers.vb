@@ -117,7 +117,7 @@ Partial Public Class FrmCrAnalyzer
     '''     Shown
     ''' </summary>
     '''--------------------------------------------------------------------------------
-    Private Sub FrmCrResizer_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub FrmCrAnalyzer_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         'INIファイル読込
         IniFileRead()
     End Sub
@@ -131,7 +131,7 @@ Partial Public Class FrmCrAnalyzer
     '''     Closing
     ''' </summary>
     '''--------------------------------------------------------------------------------
-    Private Sub FrmCrResizer_FormClosing(ByVal sender As Object, _
+    Private Sub FrmCrAnalyzer_FormClosing(ByVal sender As Object, _
                 ByVal e As System.Windows.Forms.FormClosingEventArgs) _
                 Handles Me.FormClosing
         'INIファイル書込

@@ -119,7 +119,7 @@ Partial Public Class FrmCrAnalyzer
 #Region "【初期化】"
 
     ''' <summary>書式変更判定(セクション)の用型変数</summary>
-    Private m_objFomuraSec As Object(,) = New Object(,) _
+    Private m_objFormulaSec As Object(,) = New Object(,) _
     {{"SectionAreaCssClassConditionFormulaType                  ", CRSectionAreaFormatConditionFormulaType.crSectionAreaFormatConditionFormulaTypeCssClass}, _
      {"SectionAreaEnableSuppressConditionFormulaType            ", CRSectionAreaFormatConditionFormulaType.crSectionAreaFormatConditionFormulaTypeEnableSuppress}, _
      {"SectionAreaEnableHideForDrillDownConditionFormulaType    ", CRSectionAreaFormatConditionFormulaType.crSectionAreaFormatConditionFormulaTypeEnableHideForDrillDown}, _
@@ -134,7 +134,7 @@ Partial Public Class FrmCrAnalyzer
      {"SectionAreaBackgroundColorConditionFormulaType           ", CRSectionAreaFormatConditionFormulaType.crSectionAreaFormatConditionFormulaTypeBackgroundColor}}
 
     ''' <summary>書式変更判定(共通)の用型変数</summary>
-    Private m_objFomuraCmn As Object(,) = New Object(,) _
+    Private m_objFormulaCmn As Object(,) = New Object(,) _
     {{"CssClassConditionFormulaType                             ", CRObjectFormatConditionFormulaType.crObjectFormatConditionFormulaTypeCssClass}, _
      {"EnableSuppressConditionFormulaType                       ", CRObjectFormatConditionFormulaType.crObjectFormatConditionFormulaTypeEnableSuppress}, _
      {"HorizontalAlignmentConditionFormulaType                  ", CRObjectFormatConditionFormulaType.crObjectFormatConditionFormulaTypeHorizontalAlignment}, _
@@ -147,7 +147,7 @@ Partial Public Class FrmCrAnalyzer
      {"UseSystemDefaultConditionFormulaType                     ", CRCommonFieldFormatConditionFormulaType.crCommonFieldFormatConditionFormulaTypeUseSystemDefault}}
 
     ''' <summary>書式変更判定(罫線)の用型変数</summary>
-    Private m_objFomuraBdr As Object(,) = New Object(,) _
+    Private m_objFormulaBdr As Object(,) = New Object(,) _
     {{"LeftLineStyleConditionFormulaType                        ", CRBorderConditionFormulaType.crBorderConditionFormulaTypeLeftLineStyle}, _
      {"TopLineStyleConditionFormulaType                         ", CRBorderConditionFormulaType.crBorderConditionFormulaTypeTopLineStyle}, _
      {"RightLineStyleConditionFormulaType                       ", CRBorderConditionFormulaType.crBorderConditionFormulaTypeRightLineStyle}, _
@@ -159,7 +159,7 @@ Partial Public Class FrmCrAnalyzer
      {"TightVerticalConditionFormulaType                        ", CRBorderConditionFormulaType.crBorderConditionFormulaTypeTightVertical}}
 
     ''' <summary>書式変更判定(日付)の用型変数</summary>
-    Private m_objFomuraYmd As Object(,) = New Object(,) _
+    Private m_objFormulaYmd As Object(,) = New Object(,) _
     {{"WindowsDefaultTypeConditionFormulaType                   ", CRDateFieldFormatConditionFormulaType.crDateFieldFormatConditionFormulaTypeWindowsDefaultType}, _
      {"CalendarTypeConditionFormulaType                         ", CRDateFieldFormatConditionFormulaType.crDateFieldFormatConditionFormulaTypeCalendarType}, _
      {"MonthFormatConditionFormulaType                          ", CRDateFieldFormatConditionFormulaType.crDateFieldFormatConditionFormulaTypeMonthFormat}, _
@@ -177,7 +177,7 @@ Partial Public Class FrmCrAnalyzer
      {"DateSuffixSeparatorConditionFormulaType                  ", CRDateFieldFormatConditionFormulaType.crDateFieldFormatConditionFormulaTypeDateSuffixSeparator}}
 
     ''' <summary>書式変更判定(時間)の用型変数</summary>
-    Private m_objFomuraTme As Object(,) = New Object(,) _
+    Private m_objFormulaTme As Object(,) = New Object(,) _
     {{"AMPMFormatConditionFormulaType                           ", CRTimeFieldFormatConditionFormulaType.crTimeFieldFormatConditionFormulaTypeAMPMFormat}, _
      {"AMStringConditionFormulaType                             ", CRTimeFieldFormatConditionFormulaType.crTimeFieldFormatConditionFormulaTypeAMString}, _
      {"HourFormatConditionFormulaType                           ", CRTimeFieldFormatConditionFormulaType.crTimeFieldFormatConditionFormulaTypeHourFormat}, _
@@ -189,7 +189,7 @@ Partial Public Class FrmCrAnalyzer
      {"TimeBaseConditionFormulaType                             ", CRTimeFieldFormatConditionFormulaType.crTimeFieldFormatConditionFormulaTypeTimeBase}}
 
     ''' <summary>書式変更判定(数値)の用型変数</summary>
-    Private m_objFomuraNum As Object(,) = New Object(,) _
+    Private m_objFormulaNum As Object(,) = New Object(,) _
     {{"CurrencySymbolFormatConditionFormulaType                 ", CRNumericFieldFormatConditionFormulaType.crNumericFieldFormatConditionFormulaTypeCurrencySymbolFormat}, _
      {"HasOneSymbolPerPageConditionFormulaType                  ", CRNumericFieldFormatConditionFormulaType.crNumericFieldFormatConditionFormulaTypeHasOneSymbolPerPage}, _
      {"CurrencyPositionConditionFormulaType                     ", CRNumericFieldFormatConditionFormulaType.crNumericFieldFormatConditionFormulaTypeCurrencyPosition}, _
@@ -207,7 +207,7 @@ Partial Public Class FrmCrAnalyzer
      {"ZeroValueStringConditionFormulaType                      ", CRNumericFieldFormatConditionFormulaType.crNumericFieldFormatConditionFormulaTypeZeroValueString}}
 
     ''' <summary>書式変更判定(文字)の用型変数</summary>
-    Private m_objFomuraFnt As Object(,) = New Object(,) _
+    Private m_objFormulaFnt As Object(,) = New Object(,) _
     {{"FontConditionFormulaType                                 ", CRFontColorConditionFormulaType.crFontColorConditionFormulaTypeFont}, _
      {"FontStyleConditionFormulaType                            ", CRFontColorConditionFormulaType.crFontColorConditionFormulaTypeFontStyle}, _
      {"FontSizeConditionFormulaType                             ", CRFontColorConditionFormulaType.crFontColorConditionFormulaTypeFontSize}, _
@@ -216,11 +216,11 @@ Partial Public Class FrmCrAnalyzer
      {"FontUnderLineConditionFormulaType                        ", CRFontColorConditionFormulaType.crFontColorConditionFormulaTypeFontUnderLine}}
 
     ''' <summary>書式変更判定(インタープリテーション)の用型変数</summary>
-    Private m_objFomuraInd As Object(,) = New Object(,) _
+    Private m_objFormulaInd As Object(,) = New Object(,) _
     {{"TextInterpretationConditionFormulaType                   ", CRStringFieldConditionFormulaType.crStringFieldConditionFormulaTypeTextInterpretation}}
 
     ''' <summary>書式変更判定(ハイパーリンク)の用型変数</summary>
-    Private m_objFomuraLnk As Object(,) = New Object(,) _
+    Private m_objFormulaLnk As Object(,) = New Object(,) _
     {{"HyperLinkConditionFormulaType                            ", CRObjectFormatConditionFormulaType.crObjectFormatConditionFormulaTypeHyperLink}}
 
     ''' <summary>
