@@ -47,7 +47,7 @@ Partial Public Class FrmCrAnalyzer
             End Select
             ' The tab and the file path are appended because SortedList rejects duplicate keys;
             ' equal values then order by path.
-            strCopy &= vbTab & Grd.Items(Ii).SubItems(1).Text
+            strCopy &= vbTab & Grd.Items(Ii).SubItems(m_ColIdx.Nm).Text
             sl.Add(strCopy, Me.Grd.Items(Ii))
         Next
         With Me.Grd
@@ -215,46 +215,38 @@ Partial Public Class FrmCrAnalyzer
                         Select Case coCr.Kind
                             Case ReportObjectKind.LineObject
                                 Dim loWk As LineObject = CType(coCr, LineObject)
-                                Me.m_dcmColCnt(12) += 1
+                                Me.m_dcmColCnt(m_ColIdx.Line) += 1
                                 ' This counts lines that end in a different section than the one
                                 ' they start in.
                                 If loWk.EndSectionName <> scCr.Name Then
-                                    Me.m_dcmColCnt(13) += 1
+                                    Me.m_dcmColCnt(m_ColIdx.LineS) += 1
                                 End If
                                 ' A line with equal left/right and equal top/bottom counts as
                                 ' vertical only.
                                 If loWk.Left = loWk.Right Then
                                     RefreshSts("Vertical line:" & loWk.Name)
-                                    Me.m_dcmColCnt(14) += 1
+                                    Me.m_dcmColCnt(m_ColIdx.LineV) += 1
                                 ElseIf loWk.Top = loWk.Bottom Then
                                     RefreshSts("horizontal line:" & loWk.Name)
-                                    Me.m_dcmColCnt(15) += 1
+                                    Me.m_dcmColCnt(m_ColIdx.LineH) += 1
                                 End If
                                 loWk = Nothing
                             Case ReportObjectKind.BoxObject
-                                Dim boWk As BoxObject = CType(coCr, BoxObject)
-                                RefreshSts("BoxObject:" & boWk.Name)
-                                Me.m_dcmColCnt(16) += 1
-                                boWk = Nothing
+                                RefreshSts("BoxObject:" & coCr.Name)
+                                Me.m_dcmColCnt(m_ColIdx.Box) += 1
                             Case ReportObjectKind.TextObject
-                                Dim toWk As TextObject = CType(coCr, TextObject)
-                                RefreshSts("TextObject:" & toWk.Name)
-                                Me.m_dcmColCnt(17) += 1
-                                toWk = Nothing
+                                RefreshSts("TextObject:" & coCr.Name)
+                                Me.m_dcmColCnt(m_ColIdx.Txt) += 1
                             Case ReportObjectKind.FieldHeadingObject
-                                Dim fhWk As FieldHeadingObject = CType(coCr, FieldHeadingObject)
-                                RefreshSts("FieldHeadingObject:" & fhWk.Name)
-                                Me.m_dcmColCnt(18) += 1
-                                fhWk = Nothing
+                                RefreshSts("FieldHeadingObject:" & coCr.Name)
+                                Me.m_dcmColCnt(m_ColIdx.Fix) += 1
                             Case ReportObjectKind.FieldObject
-                                Dim foWk As FieldObject = CType(coCr, FieldObject)
-                                RefreshSts("FieldObject:" & foWk.Name)
-                                Me.m_dcmColCnt(19) += 1
-                                foWk = Nothing
+                                RefreshSts("FieldObject:" & coCr.Name)
+                                Me.m_dcmColCnt(m_ColIdx.Fil) += 1
                             Case ReportObjectKind.SubreportObject
                                 Dim soWk As SubreportObject = CType(coCr, SubreportObject)
                                 RefreshSts("SubreportObject:" & soWk.Name)
-                                Me.m_dcmColCnt(20) += 1
+                                Me.m_dcmColCnt(m_ColIdx.SRpt) += 1
                                 Dim rdStmp As ReportDocument = Nothing
                                 Dim exSub As Exception = Nothing
                                 ' Fetching the subreport is tried up to four times. Only the last
@@ -277,26 +269,26 @@ Partial Public Class FrmCrAnalyzer
                                 rdStmp = Nothing
                             Case ReportObjectKind.BlobFieldObject
                                 RefreshSts("BlobFieldObject:" & coCr.Name)
-                                Me.m_dcmColCnt(21) += 1
+                                Me.m_dcmColCnt(m_ColIdx.BFil) += 1
                             Case ReportObjectKind.ChartObject
                                 RefreshSts("ChartObject:" & coCr.Name)
-                                Me.m_dcmColCnt(22) += 1
+                                Me.m_dcmColCnt(m_ColIdx.Chart) += 1
                             Case ReportObjectKind.CrossTabObject
                                 RefreshSts("CrossTabObject:" & coCr.Name)
-                                Me.m_dcmColCnt(23) += 1
+                                Me.m_dcmColCnt(m_ColIdx.Cros) += 1
                             Case ReportObjectKind.MapObject
                                 RefreshSts("MapObject:" & coCr.Name)
-                                Me.m_dcmColCnt(24) += 1
+                                Me.m_dcmColCnt(m_ColIdx.Map) += 1
                             Case ReportObjectKind.OlapGridObject
                                 RefreshSts("OlapGridObject:" & coCr.Name)
-                                Me.m_dcmColCnt(25) += 1
+                                Me.m_dcmColCnt(m_ColIdx.Olap) += 1
                             Case ReportObjectKind.PictureObject
                                 RefreshSts("PictureObject:" & coCr.Name)
-                                Me.m_dcmColCnt(26) += 1
+                                Me.m_dcmColCnt(m_ColIdx.Pic) += 1
                         End Select
                         ' The total is counted for every object that gets past the Select,
                         ' including kinds not listed there.
-                        Me.m_dcmColCnt(11) += 1
+                        Me.m_dcmColCnt(m_ColIdx.All) += 1
                     Catch ex As Exception
                         If MsgBox(ex.Message _
                & vbCrLf & "Documrent:" & Doc.Name _
@@ -311,7 +303,7 @@ Partial Public Class FrmCrAnalyzer
                 Next
                 RefreshSts("Section:" & scCr.Name)
                 ' A section is counted only if its object loop ends without an exception escaping.
-                Me.m_dcmColCnt(4) += 1
+                Me.m_dcmColCnt(m_ColIdx.Sec) += 1
             Catch ex As Exception
                 If MsgBox(ex.Message _
            & vbCrLf & "Documrent:" & Doc.Name _
@@ -325,32 +317,32 @@ Partial Public Class FrmCrAnalyzer
 
         ' These are added, not assigned, because the recursion for subreports accumulates into
         ' them.
-        Me.m_dcmColCnt(2) += Doc.Database.Tables.Count
+        Me.m_dcmColCnt(m_ColIdx.Tbl) += Doc.Database.Tables.Count
         For Each tblCr As Table In Doc.Database.Tables
             RefreshSts("Table:" & tblCr.Name)
-            Me.m_dcmColCnt(3) += tblCr.Fields.Count
+            Me.m_dcmColCnt(m_ColIdx.TblMem) += tblCr.Fields.Count
         Next
-        Me.m_dcmColCnt(5) += Doc.DataDefinition.Groups.Count
-        Me.m_dcmColCnt(6) += Doc.DataDefinition.SortFields.Count
-        Me.m_dcmColCnt(7) += Doc.DataDefinition.FormulaFields.Count
-        Me.m_dcmColCnt(8) += Doc.DataDefinition.ParameterFields.Count
-        Me.m_dcmColCnt(9) += Doc.DataDefinition.RunningTotalFields.Count
-        Me.m_dcmColCnt(10) += Doc.DataDefinition.SQLExpressionFields.Count
+        Me.m_dcmColCnt(m_ColIdx.Grp) += Doc.DataDefinition.Groups.Count
+        Me.m_dcmColCnt(m_ColIdx.Sort) += Doc.DataDefinition.SortFields.Count
+        Me.m_dcmColCnt(m_ColIdx.FilFmr) += Doc.DataDefinition.FormulaFields.Count
+        Me.m_dcmColCnt(m_ColIdx.FilPrm) += Doc.DataDefinition.ParameterFields.Count
+        Me.m_dcmColCnt(m_ColIdx.FilSum) += Doc.DataDefinition.RunningTotalFields.Count
+        Me.m_dcmColCnt(m_ColIdx.FilSql) += Doc.DataDefinition.SQLExpressionFields.Count
 
     End Sub
 
     Private Sub AnalyzeSub(ByVal intRow As Integer)
         Try
             Me.m_blnCancel = False
-            ' Columns 46 to 49 hold start time, end time, status and error text.
-            GrdSetText(intRow, 46, Now.ToString("HH:mm:ss"))
-            GrdSetText(intRow, 47, String.Empty)
-            GrdSetText(intRow, 48, "During the analysis")
-            GrdSetText(intRow, 49, String.Empty)
+            ' St, Ed, Sts and Cmt hold start time, end time, status and error text.
+            GrdSetText(intRow, m_ColIdx.St, Now.ToString("HH:mm:ss"))
+            GrdSetText(intRow, m_ColIdx.Ed, String.Empty)
+            GrdSetText(intRow, m_ColIdx.Sts, "During the analysis")
+            GrdSetText(intRow, m_ColIdx.Cmt, String.Empty)
             ' Counters are cleared per row, and subreport recursion adds to them.
             Array.Clear(Me.m_dcmColCnt, 0, Me.m_dcmColCnt.Length)
 
-            Dim strFilePath As String = GrdGetText(intRow, 1)
+            Dim strFilePath As String = GrdGetText(intRow, m_ColIdx.Nm)
             Dim Doc As New ReportDocument
             Dim rd As cr.Report = Nothing
             Try
@@ -364,20 +356,18 @@ Partial Public Class FrmCrAnalyzer
 
                 ' Counters 0 and 1 are skipped because columns 0 and 1 hold the row number and
                 ' file path. Zero counts stay blank.
-                For Ii As Integer = 2 To Me.m_dcmColCnt.Length - 1
+                For Ii As Integer = m_ColIdx.Tbl To Me.m_dcmColCnt.Length - 1
                     If Me.m_dcmColCnt(Ii) > 0 Then
                         GrdSetText(intRow, Ii, Me.m_dcmColCnt(Ii).ToString("#,##0"))
                     End If
                 Next
 
-                ' Column 45 is counter 44 as a percentage of counter 43, for example 6 of 8 gives
+                ' FrmRto is FrmCmt as a percentage of FrmCode, for example 6 of 8 gives
                 ' 75.00. A zero base shows 100.00 and avoids division by zero.
-                If Me.m_dcmColCnt(43) = 0 Then
-                    GrdSetText(intRow, 45, CStr(CDec("100.00")))
+                If Me.m_dcmColCnt(m_ColIdx.FrmCode) = 0 Then
+                    GrdSetText(intRow, m_ColIdx.FrmRto, "100.00")
                 Else
-                    With Me
-                        .GrdSetText(intRow, 45, CStr(CType(((Me.m_dcmColCnt(44) / Me.m_dcmColCnt(43)) * 100).ToString("##0.00"), Decimal)))
-                    End With
+                    GrdSetText(intRow, m_ColIdx.FrmRto, ((Me.m_dcmColCnt(m_ColIdx.FrmCmt) / Me.m_dcmColCnt(m_ColIdx.FrmCode)) * 100).ToString("##0.00"))
                 End If
 
                 'Get the page margin property
@@ -403,33 +393,33 @@ Partial Public Class FrmCrAnalyzer
                 Else
                     strPaperOrientation = "Vartical"
                 End If
-                GrdSetText(intRow, 31, strPageSize & "/" & strPaperOrientation)
+                GrdSetText(intRow, m_ColIdx.Ppi, strPageSize & "/" & strPaperOrientation)
                 ' Margins are in twips. Dividing by 567 (about 1440 per inch / 2.54) gives
                 ' centimetres, so 1134 shows as 2.00.
-                Call Me.GrdSetText(intRow, 32, (Doc.PrintOptions.PageMargins.topMargin / 567).ToString("#,##0.00"))
-                Call Me.GrdSetText(intRow, 33, (Doc.PrintOptions.PageMargins.bottomMargin / 567).ToString("#,##0.00"))
-                Call Me.GrdSetText(intRow, 34, (Doc.PrintOptions.PageMargins.leftMargin / 567).ToString("#,##0.00"))
-                Call Me.GrdSetText(intRow, 35, (Doc.PrintOptions.PageMargins.rightMargin / 567).ToString("#,##0.00"))
+                Call Me.GrdSetText(intRow, m_ColIdx.PmUp, (Doc.PrintOptions.PageMargins.topMargin / 567).ToString("#,##0.00"))
+                Call Me.GrdSetText(intRow, m_ColIdx.PmDw, (Doc.PrintOptions.PageMargins.bottomMargin / 567).ToString("#,##0.00"))
+                Call Me.GrdSetText(intRow, m_ColIdx.PmLt, (Doc.PrintOptions.PageMargins.leftMargin / 567).ToString("#,##0.00"))
+                Call Me.GrdSetText(intRow, m_ColIdx.PmRt, (Doc.PrintOptions.PageMargins.rightMargin / 567).ToString("#,##0.00"))
 
                 'Get the file property
-                GrdSetText(intRow, 29, File.GetCreationTime(strFilePath).ToString)
-                GrdSetText(intRow, 30, File.GetLastWriteTime(strFilePath).ToString)
+                GrdSetText(intRow, m_ColIdx.DtCre, File.GetCreationTime(strFilePath).ToString)
+                GrdSetText(intRow, m_ColIdx.DtUpd, File.GetLastWriteTime(strFilePath).ToString)
                 'Get the cr property
                 Dim DocProp As New dso.OleDocumentPropertiesClass
                 ' The summary properties are opened read-only when there is no write access to the
                 ' file.
                 DocProp.Open(strFilePath, True, dso.dsoFileOpenOptions.dsoOptionOpenReadOnlyIfNoWriteAccess)
-                GrdSetText(intRow, 27, DocProp.SummaryProperties.RevisionNumber)
-                GrdSetText(intRow, 28, CStr(DocProp.SummaryProperties.TotalEditTime))
+                GrdSetText(intRow, m_ColIdx.EdtCnt, DocProp.SummaryProperties.RevisionNumber)
+                GrdSetText(intRow, m_ColIdx.TtlTm, CStr(DocProp.SummaryProperties.TotalEditTime))
                 DocProp.Close(False)
                 DocProp = Nothing
 
-                GrdSetText(intRow, 47, Now.ToString("HH:mm:ss"))
-                GrdSetText(intRow, 48, "Completion")
-                GrdSetText(intRow, 49, String.Empty)
-                RefreshSts("Has completed.""" & GrdGetText(intRow, 1) & """")
+                GrdSetText(intRow, m_ColIdx.Ed, Now.ToString("HH:mm:ss"))
+                GrdSetText(intRow, m_ColIdx.Sts, "Completion")
+                GrdSetText(intRow, m_ColIdx.Cmt, String.Empty)
+                RefreshSts("Has completed.""" & GrdGetText(intRow, m_ColIdx.Nm) & """")
             Catch ex As Exception
-                GrdSetText(intRow, 49, ex.Message)
+                GrdSetText(intRow, m_ColIdx.Cmt, ex.Message)
             End Try
             ' This runs whether or not the analysis failed.
             Me.m_CRApp.CanClose()
@@ -442,7 +432,7 @@ Partial Public Class FrmCrAnalyzer
             ' Invoke runs the renumbering on the thread that owns the grid.
             Call Grd.Invoke(New Action(Sub() GrdRenumber(0)))
         Catch ex As Exception
-            GrdSetText(intRow, 49, ex.Message)
+            GrdSetText(intRow, m_ColIdx.Cmt, ex.Message)
             ' Grid sort and copy are re-enabled after an unexpected failure.
             Me.m_blnEventEnabled = True
         End Try

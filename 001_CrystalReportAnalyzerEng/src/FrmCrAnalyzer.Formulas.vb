@@ -330,7 +330,6 @@ Partial Public Class FrmCrAnalyzer
 
 
             Dim blnFound As Boolean = False
-            Dim pd As New Printing.PrintDocument
 
             For Each strFile As String In strFiles
                 '拡張子「.rpt」のみ処理

@@ -57,7 +57,7 @@ Partial Public Class FrmCrAnalyzer
         Me.Grd.AutoResizeColumns(ColumnHeaderAutoResizeStyle.HeaderSize)
         ' The header-size auto-resize would make column 1 as narrow as its caption, so it is
         ' widened to 300 pixels afterwards to show file paths.
-        Me.Grd.Columns(1).Width = 300
+        Me.Grd.Columns(m_ColIdx.Nm).Width = 300
         '---------------------------------------------------------------------------
         '合計・平均算出用配列
         '   InitializeComponentの中で Length = 0になる？？？
@@ -376,7 +376,7 @@ Partial Public Class FrmCrAnalyzer
                 ' The file comes from FocusedItem, which is column 1 of the row. It is not taken
                 ' from the selection list.
                 Me.m_FrmCrViewer.Preview( _
-                    Me.Grd.FocusedItem.SubItems(1).Text, Me.m_strSvrName.Trim, _
+                    Me.Grd.FocusedItem.SubItems(m_ColIdx.Nm).Text, Me.m_strSvrName.Trim, _
                     Me.m_strDbName.Trim, Me.m_strUsrName.Trim, Me.m_strPassword.Trim)
             End If
         Catch ex As Exception
@@ -445,7 +445,7 @@ Partial Public Class FrmCrAnalyzer
             For row As Integer = 0 To Me.Grd.Items.Count - 1 Step 1
                 ' Clearing starts at column 2, so columns 0 and 1 are kept. Column 1 holds the
                 ' file path that the preview reads.
-                For col As Integer = 2 To Me.m_dcmColCnt.Length - 1 Step 1
+                For col As Integer = m_ColIdx.Tbl To Me.m_dcmColCnt.Length - 1 Step 1
                     Me.GrdSetText(row, col, Nothing)
                 Next col
             Next row
@@ -620,10 +620,9 @@ Partial Public Class FrmCrAnalyzer
             '必須チェック：存在
             '---------------------------------------------------------------------------
             If System.IO.File.Exists(strHelpFile) = True Then
-                Dim objProcess As System.Diagnostics.Process
                 ' Process.Start opens the .htm file with the program associated with that file
                 ' type.
-                objProcess = System.Diagnostics.Process.Start(strHelpFile)
+                System.Diagnostics.Process.Start(strHelpFile)
             Else
                 MsgBox("Help file can not be found." & vbNewLine & strHelpFile)
             End If
