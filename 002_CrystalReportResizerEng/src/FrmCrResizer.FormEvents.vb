@@ -208,7 +208,6 @@ Partial Public Class FrmCrResizer
             Me.m_blnEventEnabled = False
 
             Dim rowMove As ListViewItem     'Move data
-            Dim rowNew As ListViewItem      'Data to insert after moving
             Dim intMove As Integer          'Move the travel distance (-1 or +1)
 
             Grd.BeginUpdate()

@@ -5,7 +5,7 @@ Partial Public Class FrmCrResizer
 
     Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click, tsmPreview.Click
         ' m_blnEventEnabled guards against re-entry while a handler or the conversion is running.
-        ' Finally restores it on every exit, including the Exit Sub at 29.
+        ' Finally restores it on every exit, including the Exit Sub when the dialog is cancelled.
         If m_blnEventEnabled = False Then Exit Sub
         Try
             m_blnEventEnabled = False
@@ -147,7 +147,7 @@ Partial Public Class FrmCrResizer
             m_blnCancel = False
             m_strErrMsgAll = String.Empty
             ' The sample is cleared so that a preview never shows a document from an earlier run.
-            m_RptDocSumple = Nothing
+            m_RptDocSample = Nothing
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             Grd.Select()
 
@@ -182,12 +182,10 @@ Partial Public Class FrmCrResizer
     ''' </summary>
     Private Sub ReSizeMain()
         For intRow As Integer = 0 To Grd.Items.Count - 1
-            ' The selection is cleared first so that only the current row is selected before it is
-            ' added at 153.
-            Dim objBefore0 As Windows.Forms.ListView.SelectedIndexCollection = Grd.SelectedIndices
-            Grd.Invoke(New Action(Of Windows.Forms.Control)(Sub(ctl) objBefore0.Clear()), New Object() {Grd})
-            Dim objBefore9 As Windows.Forms.ListView.SelectedIndexCollection = Grd.SelectedIndices
-            Grd.Invoke(New Action(Of Integer)(Sub(idx) objBefore9.Add(idx)), New Object() {intRow})
+            ' The selection is cleared first so that only the current row is selected once it is
+            ' added.
+            Grd.Invoke(New Action(Of Windows.Forms.Control)(Sub(ctl) Grd.SelectedIndices.Clear()), New Object() {Grd})
+            Grd.Invoke(New Action(Of Integer)(Sub(idx) Grd.SelectedIndices.Add(idx)), New Object() {intRow})
             ReSizeRow(intRow)
         Next
         Invoke(New Action(Of Windows.Forms.Control)(AddressOf ReSize_End), New Object() {Me})
@@ -220,10 +218,10 @@ Partial Public Class FrmCrResizer
             '決済未済の場合、プレビューを表示する(最初の1件のみ)
             If MsgBox("Since the license is unregistered, it was not able to output the file." & vbCrLf & "Do you want to display a preview of the conversion after the first file?" & vbCrLf & "Print is also available.", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Confirmation") = vbYes Then
                 If m_FrmCrViewer Is Nothing Then m_FrmCrViewer = New FrmCrViewerRiz
-                m_FrmCrViewer.Preview(Grd.Items(0).SubItems(1).Text, "After conversion", m_strSvrName.Trim, m_strDbName.Trim, m_strUsrName.Trim, m_strPassword.Trim, m_RptDocSumple)
+                m_FrmCrViewer.Preview(Grd.Items(0).SubItems(1).Text, "After conversion", m_strSvrName.Trim, m_strDbName.Trim, m_strUsrName.Trim, m_strPassword.Trim, m_RptDocSample)
                 ' The clone is handed to the viewer and dropped here, so the next run starts
                 ' without it.
-                m_RptDocSumple = Nothing
+                m_RptDocSample = Nothing
             End If
         End If
         m_blnEventEnabled = True
@@ -317,7 +315,7 @@ Partial Public Class FrmCrResizer
                     If btnCredit.Visible Then
                         'クレジット未払い時
                         If intRow = 0 Then
-                            m_RptDocSumple = rptdoc.Clone
+                            m_RptDocSample = rptdoc.Clone
                         End If
                     Else
                         'クレジット決済済み時
@@ -371,8 +369,7 @@ Partial Public Class FrmCrResizer
             hashDefFnt.Clear()
             hashDefFnt = Nothing
 
-            Dim objBefore1 As Windows.Forms.ListView = Grd
-            Invoke(New Action(Of Windows.Forms.Control)(Sub(ctl) objBefore1.Refresh()), New Object() {Me})
+            Invoke(New Action(Of Windows.Forms.Control)(Sub(ctl) Grd.Refresh()), New Object() {Me})
 
         Catch ex As Exception
             GrdSetText(intRow, 7, ex.Message)
@@ -416,7 +413,7 @@ Partial Public Class FrmCrResizer
             ' looks for C:\Tools\Help\Resizer\index.htm.
             Dim strHelpPath As String = System.Windows.Forms.Application.StartupPath & System.IO.Path.DirectorySeparatorChar & "Help" & System.IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileNameWithoutExtension(System.Windows.Forms.Application.ExecutablePath) & System.IO.Path.DirectorySeparatorChar & "index.htm"
             If System.IO.File.Exists(strHelpPath) Then
-                Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(strHelpPath)
+                System.Diagnostics.Process.Start(strHelpPath)
             Else
                 MsgBox("Help file can not be found." & vbCrLf & strHelpPath)
             End If
@@ -614,8 +611,8 @@ Partial Public Class FrmCrResizer
     End Sub
 
     Private Sub Grd_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Grd.DragDrop
-        Dim strMover As String() = e.Data.GetData(DataFormats.FileDrop, False)
-        GrdAddFiles(strMover)
+        Dim strFiles As String() = e.Data.GetData(DataFormats.FileDrop, False)
+        GrdAddFiles(strFiles)
     End Sub
 
     Private Sub Grd_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles Grd.ColumnClick

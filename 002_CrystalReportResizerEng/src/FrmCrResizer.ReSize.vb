@@ -493,7 +493,7 @@ Partial Public Class FrmCrResizer
         Try
             Dim blnAdd As Boolean
             Dim intSel As Integer
-            Dim intCountA, intCountB As Integer             'Counter
+            Dim intCountA, intSubreportCount As Integer             'Counter
             Dim strPaperOrientation, strPaperSize As String  'Work
 
             'Review
@@ -563,7 +563,7 @@ Partial Public Class FrmCrResizer
                         strPaperOrientation = strPaperSize & "/" & strPaperOrientation
 
                         ''Information on the subreport
-                        intCountB = repDoc.Subreports.Count
+                        intSubreportCount = repDoc.Subreports.Count
 
                         ''Closure
                         repDoc.Close()
@@ -577,7 +577,7 @@ Partial Public Class FrmCrResizer
                                 {String.Empty _
                                 , strFne _
                                 , strPaperOrientation _
-                                , CStr(intCountB) _
+                                , CStr(intSubreportCount) _
                                 , String.Empty _
                                 , String.Empty _
                                 , String.Empty _

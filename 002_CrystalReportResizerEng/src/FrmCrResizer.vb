@@ -126,7 +126,7 @@ Partial Public Class FrmCrResizer
     ''' <summary>
     ''' Stays Nothing until a report is loaded, so every use must check for Nothing first.
     ''' </summary>
-    Private m_RptDocSumple As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
+    Private m_RptDocSample As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
 #End Region
 
     ''' <summary>
